@@ -128,9 +128,8 @@ Partial Public Class FormView
                 endIndex = (pulsantieraParameter.IndexOf(",", startIndex))
                 fontType = pulsantieraParameter.Substring(startIndex, (endIndex - startIndex))
 
-                ' The same search on "Size=" gives "8". Convert.ToInt32 below turns this text into
-                ' the point size, so only a whole-number size converts. Any parse failure goes to
-                ' the Catch and the font stays as it was.
+                ' The same search on "Size=" gives "8", or "14.25" for a fractional size.
+                ' Convert.ToSingle below turns this text into the point size, fraction included.
                 startIndex = (pulsantieraParameter.IndexOf("Size=") + 5)
                 endIndex = (pulsantieraParameter.IndexOf(",", startIndex))
                 size = pulsantieraParameter.Substring(startIndex, (endIndex - startIndex))
@@ -142,7 +141,7 @@ Partial Public Class FormView
                 endIndex = (pulsantieraParameter.IndexOf("]", startIndex))
                 fontColor = pulsantieraParameter.Substring(startIndex, (endIndex - startIndex))
 
-                Me.fontDialog.Font = New System.Drawing.Font(fontType, CType(Convert.ToInt32(size.ToString), Single))
+                Me.fontDialog.Font = New System.Drawing.Font(fontType, Convert.ToSingle(size.ToString))
                 Me.fontDialog.Color = Color.FromName(fontColor)
                 Me.LoadFontParameters()
             End If

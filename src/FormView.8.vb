@@ -520,9 +520,9 @@ Partial Public Class FormView
                 RBDymo24_3Pulsanti.Enabled = True
                 RBDymo12_6Pulsanti.Enabled = True
                 RBDymo12_3Pulsanti.Enabled = True
-                tabPage6Btn.Visible = True
-                tabPage3Btn.Visible = True
-                tabPage1Btn.Visible = True
+                tabPage6Btn.Enabled = True
+                tabPage3Btn.Enabled = True
+                tabPage1Btn.Enabled = True
                 tabControl.Visible = True
                 TabQuadra.Visible = False
                 ' Checking the 6-button paper raises its CheckedChanged when it was not already

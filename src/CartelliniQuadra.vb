@@ -1,0 +1,110 @@
+''' <summary>
+''' The Quadra panels as ReportQuadra reads them: the texts of up to four labels and the size of each.
+''' </summary>
+Public Class CartelliniQuadra
+    Inherits DataSet
+
+    Public ReadOnly Property Pulsantiera As New PulsantieraDataTable
+
+    Public Sub New()
+        DataSetName = "CartelliniQuadra"
+        Tables.Add(Pulsantiera)
+    End Sub
+
+    Public Class PulsantieraDataTable
+        Inherits TypedTable(Of PulsantieraRow)
+
+        Public Sub New()
+            MyBase.New("Pulsantiera", {"NumCartellini", "ChSizeA", "ChSizeB", "ChSizeC", "ChSizeD"}, {"TextCartellinoA", "TextCartellinoB", "TextCartellinoC", "TextCartellinoD"})
+        End Sub
+    End Class
+
+    Public Class PulsantieraRow
+        Inherits DataRow
+
+        Friend Sub New(ByVal builder As DataRowBuilder)
+            MyBase.New(builder)
+        End Sub
+
+        Public Property NumCartellini As Integer
+            Get
+                Return CInt(Me("NumCartellini"))
+            End Get
+            Set(ByVal value As Integer)
+                Me("NumCartellini") = value
+            End Set
+        End Property
+
+        Public Property TextCartellinoA As String
+            Get
+                Return CStr(Me("TextCartellinoA"))
+            End Get
+            Set(ByVal value As String)
+                Me("TextCartellinoA") = value
+            End Set
+        End Property
+
+        Public Property TextCartellinoB As String
+            Get
+                Return CStr(Me("TextCartellinoB"))
+            End Get
+            Set(ByVal value As String)
+                Me("TextCartellinoB") = value
+            End Set
+        End Property
+
+        Public Property TextCartellinoC As String
+            Get
+                Return CStr(Me("TextCartellinoC"))
+            End Get
+            Set(ByVal value As String)
+                Me("TextCartellinoC") = value
+            End Set
+        End Property
+
+        Public Property TextCartellinoD As String
+            Get
+                Return CStr(Me("TextCartellinoD"))
+            End Get
+            Set(ByVal value As String)
+                Me("TextCartellinoD") = value
+            End Set
+        End Property
+
+        Public Property ChSizeA As Integer
+            Get
+                Return CInt(Me("ChSizeA"))
+            End Get
+            Set(ByVal value As Integer)
+                Me("ChSizeA") = value
+            End Set
+        End Property
+
+        Public Property ChSizeB As Integer
+            Get
+                Return CInt(Me("ChSizeB"))
+            End Get
+            Set(ByVal value As Integer)
+                Me("ChSizeB") = value
+            End Set
+        End Property
+
+        Public Property ChSizeC As Integer
+            Get
+                Return CInt(Me("ChSizeC"))
+            End Get
+            Set(ByVal value As Integer)
+                Me("ChSizeC") = value
+            End Set
+        End Property
+
+        Public Property ChSizeD As Integer
+            Get
+                Return CInt(Me("ChSizeD"))
+            End Get
+            Set(ByVal value As Integer)
+                Me("ChSizeD") = value
+            End Set
+        End Property
+    End Class
+End Class

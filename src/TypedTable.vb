@@ -1,0 +1,37 @@
+''' <summary>
+''' The common part of the typed tables of the program's datasets: rows by position, the row count,
+''' and typed rows from NewRow and Select.
+''' </summary>
+Public MustInherit Class TypedTable(Of TRow As DataRow)
+    Inherits DataTable
+
+    Protected Sub New(ByVal tableName As String, ByVal intColumns As String(), ByVal stringColumns As String())
+        MyBase.New(tableName)
+        For Each column As String In stringColumns
+            Columns.Add(column, GetType(String))
+        Next
+        For Each column As String In intColumns
+            Columns.Add(column, GetType(Integer))
+        Next
+    End Sub
+
+    Default Public ReadOnly Property Item(ByVal index As Integer) As TRow
+        Get
+            Return CType(Rows(index), TRow)
+        End Get
+    End Property
+
+    Public ReadOnly Property Count As Integer
+        Get
+            Return Rows.Count
+        End Get
+    End Property
+
+    Protected Overrides Function GetRowType() As Type
+        Return GetType(TRow)
+    End Function
+
+    Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
+        Return CType(Activator.CreateInstance(GetType(TRow), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, New Object() {builder}, Nothing), DataRow)
+    End Function
+End Class

@@ -1,0 +1,68 @@
+Imports System.ComponentModel
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives FormView as Sub Main joins it: the form is created and shown so that Load runs, and
+''' modal boxes are answered from a timer.
+''' </summary>
+Friend Module Ui
+
+    Friend Function OpenMainForm() As FormView
+        Dim form As New FormView
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>Calls a member of the form that the program itself calls, whatever its access.</summary>
+    Friend Function CallForm(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Dim method As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+        Try
+            Return method.Invoke(target, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>Raises a file dialog's FileOk, as the dialog does when its OK is pressed.</summary>
+    Friend Sub ConfirmFile(ByVal dialog As FileDialog, ByVal fileName As String)
+        dialog.FileName = fileName
+        CallForm(dialog, "OnFileOk", New CancelEventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' Runs action on the first modal box that opens over the main window, from a timer, then
+    ''' runs start, which opens the box. Returns the text that the box showed.
+    ''' </summary>
+    Friend Function WithModal(ByVal start As Action, ByVal action As Action(Of Form)) As String
+        Dim seen As String = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms
+                                       If open.Modal Then
+                                           timer.Stop()
+                                           seen = ModalText(open)
+                                           action(open)
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        start()
+        timer.Stop()
+        timer.Dispose()
+        Return seen
+    End Function
+
+    Private Function ModalText(ByVal box As Form) As String
+        Dim field As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return If(field Is Nothing, box.Text, CStr(field.GetValue(box)))
+    End Function
+
+    Friend Sub Answer(ByVal box As Form, ByVal result As DialogResult)
+        box.DialogResult = result
+    End Sub
+
+End Module
