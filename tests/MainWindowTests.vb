@@ -1,29 +1,292 @@
+Imports System.IO
+
+''' <summary>The main-window jobs J1 to J14, each through FormView as Sub Main joins it.</summary>
 Public Class MainWindowTests
+    Implements IDisposable
+
+    Private ReadOnly form As FormView = OpenMainForm()
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Directory.CreateDirectory(folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Close()
+        Directory.Delete(folder, True)
+    End Sub
+
+    Private Sub AddPanel6(ByVal ParamArray texts() As String)
+        Dim boxes() As TextBox = {form.TBCartellinoA6, form.TBCartellinoB6, form.TBCartellinoC6, form.TBCartellinoD6, form.TBCartellinoE6, form.TBCartellinoF6}
+        For i As Integer = 0 To texts.Length - 1
+            boxes(i).Text = texts(i)
+        Next
+        form.btnSaveInsert6.PerformClick()
+    End Sub
+
+    Private Sub AddQuadra2(ByVal a As String, ByVal b As String)
+        form.cbModules.SelectedIndex = 0
+        form.TabQuadra.SelectedIndex = 1
+        form.TBQuadra2A.Text = a
+        form.TBQuadra2B.Text = b
+        form.btnSaveInsertQuadra2.PerformClick()
+    End Sub
+
+    Private Function WriteFile(ByVal name As String, ByVal xml As String) As String
+        Dim file As String = Path.Combine(folder, name)
+        System.IO.File.WriteAllText(file, xml)
+        Return file
+    End Function
+
+    Private Function Children(ByVal index As Integer) As String()
+        Return form.treeViewPulsantiere.Nodes(index).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
+    End Function
 
     <Fact>
     Public Sub J1_StartShowsTheMainWindowInTheOsLanguage()
-        Dim form As FormView = OpenMainForm()
         Assert.Equal("Art1235", form.Text)
         Assert.Equal("iKall", form.cbModules.Text)
         Assert.True(form.RBCarta6Pulsanti.Checked)
         Assert.Equal("Language", form.MenuItemLang.Text)
         Assert.Equal("Open a file of panels or a contact list", form.ToolTip.GetToolTip(form.btnOpen))
-        Assert.StartsWith(form.fontDialog.Font.Name & " - ", form.tBFontDescr.Text)
-        form.Close()
+        Assert.Equal(form.fontDialog.Font.Name & " - " & form.fontDialog.Font.Size.ToString, form.tBFontDescr.Text)
+        Assert.False(form.tabControl.Enabled)
     End Sub
 
     <Fact>
-    Public Sub Probe_ClearAsksAndOkDeletes()
-        Dim form As FormView = OpenMainForm()
+    Public Sub J2_NewFileEmptiesTreeAndPanelsAndEnablesEditing()
         form.BtnNewFile.PerformClick()
-        form.TBCartellinoA6.Text = "Rossi"
-        form.btnSaveInsert6.PerformClick()
-        form.btnFirst.PerformClick()
-        Console.WriteLine("count " & form.DatasetPulsantiere.Pulsantiera.Count & " sel " & (form.treeViewPulsantiere.SelectedNode IsNot Nothing) & " nodes " & form.treeViewPulsantiere.Nodes.Count)
-        Dim text As String = WithModal(Sub() form.BtnClearCurrent.PerformClick(), Sub(box) Answer(box, DialogResult.OK))
-        Assert.Equal("Delete the selected button panel?", text)
+        AddPanel6("Rossi")
+        form.Text = "Art1235 - old.xml"
+        form.BtnNewFile.PerformClick()
+        Assert.Equal(0, form.treeViewPulsantiere.Nodes.Count)
         Assert.Equal(0, form.DatasetPulsantiere.Pulsantiera.Count)
-        form.Close()
+        Assert.True(form.tabControl.Enabled)
+        Assert.True(form.TabQuadra.Enabled)
+        Assert.Equal("Art1235", form.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J3_InsertAddsARowAndANodePerLabel()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi" & vbCrLf & "Mario", "Bianchi", "", "", "", "Verdi")
+        Dim row As Pulsantiere.PulsantieraRow = form.DatasetPulsantiere.Pulsantiera(0)
+        Assert.Equal("1", row.TextPulsantiera)
+        Assert.Equal("Rossi" & vbCrLf & "Mario", row.TextCartellinoA)
+        Assert.Equal("Verdi", row.TextCartellinoF)
+        Assert.Equal(6, row.NumCartellini)
+        Assert.Equal("iKall", row.TipoPulsantiera)
+        Assert.Equal(form.TBCartellinoA6.Font.ToString, row.FontType)
+        Assert.Equal(form.TBCartellinoA6.ForeColor.ToString, row.FontColor)
+        Assert.Equal("1", form.treeViewPulsantiere.Nodes(0).Text)
+        Assert.Equal({"Rossi  Mario", "Bianchi", "", "", "", "Verdi"}, Children(0))
+        Assert.Equal("0/1", form.tBShowCurrRec.Text)
+        Assert.Equal("", form.TBCartellinoA6.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J4_NewPanelClearsTheBoxesAndTheSelection()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi")
+        form.btnFirst.PerformClick()
+        Assert.True(form.TBCartellinoA6.ReadOnly)
+        form.BtnNew.PerformClick()
+        Assert.Null(form.treeViewPulsantiere.SelectedNode)
+        Assert.Equal("", form.TBCartellinoA6.Text)
+        Assert.False(form.TBCartellinoA6.ReadOnly)
+        Assert.True(form.tabControl.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub J5_ModifyOverwritesTheSelectedPanel()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi")
+        AddPanel6("Neri")
+        form.btnFirst.PerformClick()
+        form.BtnModify.PerformClick()
+        Assert.Equal("Rossi", form.TBCartellinoA6.Text)
+        Assert.False(form.TBCartellinoA6.ReadOnly)
+        form.TBCartellinoB6.Text = "Gialli"
+        form.btnSaveInsert6.PerformClick()
+        Assert.Equal(2, form.DatasetPulsantiere.Pulsantiera.Count)
+        Assert.Equal("Gialli", form.DatasetPulsantiere.Pulsantiera(0).TextCartellinoB)
+        Assert.Equal("Gialli", Children(0)(1))
+        Assert.Equal("Neri", form.DatasetPulsantiere.Pulsantiera(1).TextCartellinoA)
+    End Sub
+
+    <Fact>
+    Public Sub J6_DeleteAsksAndOkRemovesThePanelAndRenumbers()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi")
+        AddPanel6("Neri")
+        form.btnFirst.PerformClick()
+        Dim question As String = WithModal(Sub() form.BtnClearCurrent.PerformClick(), Sub(box) Answer(box, DialogResult.OK))
+        Assert.Equal("Delete the selected button panel?", question)
+        Assert.Equal(1, form.DatasetPulsantiere.Pulsantiera.Count)
+        Assert.Equal("Neri", form.DatasetPulsantiere.Pulsantiera(0).TextCartellinoA)
+        Assert.Equal("1", form.treeViewPulsantiere.Nodes(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub J6_CancelKeepsThePanel()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi")
+        form.btnFirst.PerformClick()
+        WithModal(Sub() form.BtnClearCurrent.PerformClick(), Sub(box) Answer(box, DialogResult.Cancel))
+        Assert.Equal(1, form.DatasetPulsantiere.Pulsantiera.Count)
+    End Sub
+
+    <Fact>
+    Public Sub J7_NavigationLoadsEachPanelReadOnly()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi")
+        form.tabControl.SelectedIndex = 1
+        form.TBCartellinoA3.Text = "Tre"
+        form.btnSaveInsert3.PerformClick()
+        AddQuadra2("Uno", "Due")
+        form.btnFirst.PerformClick()
+        Assert.Equal("1/3", form.tBShowCurrRec.Text)
+        Assert.Equal("Rossi", form.TBCartellinoA6.Text)
+        form.btnNext.PerformClick()
+        Assert.Equal("2/3", form.tBShowCurrRec.Text)
+        Assert.Equal(1, form.tabControl.SelectedIndex)
+        Assert.Equal("Tre", form.TBCartellinoA3.Text)
+        Assert.True(form.TBCartellinoA3.ReadOnly)
+        form.btnLast.PerformClick()
+        Assert.Equal("3/3", form.tBShowCurrRec.Text)
+        Assert.True(form.TabQuadra.Visible)
+        Assert.Equal(1, form.TabQuadra.SelectedIndex)
+        Assert.Equal("Due", form.TBQuadra2B.Text)
+        Assert.False(form.TabQuadra.Enabled)
+        form.btnPrev.PerformClick()
+        Assert.Equal("2/3", form.tBShowCurrRec.Text)
+        Dim node As TreeNode = form.treeViewPulsantiere.Nodes(0)
+        form.treeViewPulsantiere.SelectedNode = node
+        CallForm(form.treeViewPulsantiere, "OnAfterSelect", New TreeViewEventArgs(node, TreeViewAction.ByMouse))
+        Assert.Equal("1/3", form.tBShowCurrRec.Text)
+        Assert.Equal("Rossi", form.TBCartellinoA6.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J8_FontAndColourGoToEveryBoxAndPanel()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi")
+        form.fontDialog.Font = New Font(FontFamily.GenericSerif, 20.0!)
+        form.fontDialog.Color = Color.Red
+        WithModal(Sub() form.btnFont.PerformClick(), Sub(box) Press(box, "OK"))
+        For Each box As TextBox In {form.TBCartellinoA6, form.TBCartellinoC3, form.TBCartellinoA1, form.TBQuadra1, form.TBQuadra4D}
+            Assert.Equal(20.0!, box.Font.Size)
+            Assert.Equal(Color.Red, box.ForeColor)
+        Next
+        Assert.Equal(form.fontDialog.Font.Name & " - 20", form.tBFontDescr.Text)
+        Assert.Equal(form.fontDialog.Font.ToString, form.DatasetPulsantiere.Pulsantiera(0).FontType)
+        Assert.Equal("Color [Red]", form.DatasetPulsantiere.Pulsantiera(0).FontColor)
+    End Sub
+
+    <Fact>
+    Public Sub J9_AlignmentButtonsAlignEveryLabelBox()
+        form.RBtnLeftAlign.PerformClick()
+        Assert.Equal(HorizontalAlignment.Left, form.TBCartellinoA6.TextAlign)
+        Assert.Equal(HorizontalAlignment.Left, form.TBQuadra4D.TextAlign)
+        form.RBtnRightAlign.PerformClick()
+        Assert.Equal(HorizontalAlignment.Right, form.TBCartellinoA1.TextAlign)
+        form.RBtnCenterAlign.PerformClick()
+        Assert.Equal(HorizontalAlignment.Center, form.TBQuadra2B.TextAlign)
+    End Sub
+
+    <Fact>
+    Public Sub J10_QuadraModuleAllowsOnlyItsSheetAndTabs()
+        form.cbModules.SelectedIndex = 0
+        Assert.True(form.RBCartaQuadra.Checked)
+        Assert.True(form.TabQuadra.Visible)
+        Assert.False(form.tabControl.Visible)
+        Assert.False(form.RBCartaLibera.Enabled)
+        Assert.False(form.RBCarta6Pulsanti.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub J11_FreePaperTurnsAutosizeOffAndTheBoxesExcludeEachOther()
+        form.CBAutoSizeText.Checked = True
+        form.CBAutoMinSizeText.Checked = True
+        Assert.False(form.CBAutoSizeText.Checked)
+        form.CBAutoSizeText.Checked = True
+        Assert.False(form.CBAutoMinSizeText.Checked)
+        form.RBCartaLibera.PerformClick()
+        Assert.False(form.CBAutoSizeText.Checked)
+        Assert.False(form.CBAutoSizeText.Enabled)
+        Assert.False(form.CBAutoMinSizeText.Enabled)
+        form.RBCarta3Pulsanti.PerformClick()
+        Assert.True(form.CBAutoSizeText.Enabled)
+        Assert.True(form.CBAutoMinSizeText.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub J12_SaveOffersTheModuleNameAndWritesTheXml()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi")
+        Dim offered As String = Nothing
+        WithModal(Sub() form.btnSaveFile.PerformClick(), Sub(box)
+                                                             offered = Path.GetFileName(form.saveFileDialog.FileName)
+                                                             Answer(box, DialogResult.Cancel)
+                                                         End Sub)
+        Assert.Equal("iKall.xml", offered)
+        Dim file As String = Path.Combine(folder, "panels.xml")
+        ConfirmFile(form.saveFileDialog, file)
+        Assert.Contains("<TextCartellinoA>Rossi</TextCartellinoA>", System.IO.File.ReadAllText(file))
+        Assert.Equal("Art1235 - panels.xml", form.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J13_OpenRestoresPanelsFontAndColourWithNoErrorBox()
+        form.BtnNewFile.PerformClick()
+        form.fontDialog.Color = Color.Blue
+        CallForm(form, "LoadFontParameters")
+        AddPanel6("Rossi", "Bianchi")
+        AddQuadra2("Uno", "Due")
+        Dim saved As Font = form.fontDialog.Font
+        Dim file As String = Path.Combine(folder, "panels.xml")
+        ConfirmFile(form.saveFileDialog, file)
+        form.BtnNewFile.PerformClick()
+        form.fontDialog.Font = New Font(FontFamily.GenericSerif, 9.0!)
+        form.fontDialog.Color = Color.Black
+        Assert.Null(ModalShownBy(Sub() ConfirmFile(form.openFileDialog, file)))
+        Assert.Equal(2, form.DatasetPulsantiere.Pulsantiera.Count)
+        Assert.Equal(saved.Name, form.fontDialog.Font.Name)
+        Assert.Equal(saved.Size, form.fontDialog.Font.Size)
+        Assert.Equal(Color.Blue.Name, form.fontDialog.Color.Name)
+        Assert.Equal({"Uno", "Due"}, Children(1))
+        Assert.Equal("1/2", form.tBShowCurrRec.Text)
+        Assert.Equal("Rossi", form.TBCartellinoA6.Text)
+        Assert.Equal("Art1235 - panels.xml", form.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J13_AFractionalFontSizeOpensWithNoErrorBox()
+        Dim file As String = WriteFile("windows.xml", "<Pulsantiere><Pulsantiera><FontType>[Font: Name=Arial, Size=14.25, Units=3, GdiCharSet=0, GdiVerticalFont=False]</FontType>" &
+                                       "<FontColor>Color [Red]</FontColor><TextPulsantiera>1</TextPulsantiera><TextCartellinoA>Rossi</TextCartellinoA><NumCartellini>1</NumCartellini>" &
+                                       "<TipoPulsantiera>iKall</TipoPulsantiera></Pulsantiera></Pulsantiere>")
+        Assert.Null(ModalShownBy(Sub() ConfirmFile(form.openFileDialog, file)))
+        Assert.Equal("Red", form.fontDialog.Color.Name)
+        Assert.Equal(2, form.tabControl.SelectedIndex)
+        Assert.Equal("Rossi", form.TBCartellinoA1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J13_AFileWithNeitherPanelsNorNamesIsRefused()
+        Dim file As String = WriteFile("other.xml", "<Other><Thing>1</Thing></Other>")
+        Assert.Equal("The file holds neither button panels nor contact names.", ModalShownBy(Sub() ConfirmFile(form.openFileDialog, file)))
+        Assert.Equal(0, form.treeViewPulsantiere.Nodes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub J14_ContactListFillsSixLabelPanelsInOrder()
+        Dim names As String = String.Concat(Enumerable.Range(1, 8).Select(Function(i) "<Name><Utente>Name " & i & "</Utente></Name>"))
+        Dim file As String = WriteFile("contacts.xml", "<DSTypedNames>" & names & "</DSTypedNames>")
+        Assert.Null(ModalShownBy(Sub() ConfirmFile(form.openFileDialog, file)))
+        Assert.Equal(2, form.DatasetPulsantiere.Pulsantiera.Count)
+        Assert.Equal({"Name 1", "Name 2", "Name 3", "Name 4", "Name 5", "Name 6"}, Children(0))
+        Assert.Equal({"Name 7", "Name 8", "", "", "", ""}, Children(1))
+        Assert.Equal(6, form.DatasetPulsantiere.Pulsantiera(1).NumCartellini)
     End Sub
 
 End Class

@@ -65,4 +65,21 @@ Friend Module Ui
         box.DialogResult = result
     End Sub
 
+    ''' <summary>Runs start and returns the text of any modal box it opened, closing the box.</summary>
+    Friend Function ModalShownBy(ByVal start As Action) As String
+        Return WithModal(start, Sub(box) Answer(box, DialogResult.Cancel))
+    End Function
+
+    ''' <summary>Presses the button of a modal box that shows the given text.</summary>
+    Friend Function Press(ByVal box As Control, ByVal text As String) As Boolean
+        For Each child As Control In box.Controls
+            If TypeOf child Is Button AndAlso child.Text = text Then
+                CType(child, Button).PerformClick()
+                Return True
+            End If
+            If Press(child, text) Then Return True
+        Next
+        Return False
+    End Function
+
 End Module
