@@ -65,6 +65,17 @@ Friend Module Ui
         box.DialogResult = result
     End Sub
 
+    ''' <summary>
+    ''' The size that a font dialog holds when given the family of this one at the given size. Mono's
+    ''' FontDialog keeps only the sizes of its own list and turns others into 6; Windows keeps any.
+    ''' </summary>
+    Friend Function DialogFontSize(ByVal fontDialog As FontDialog, ByVal size As Integer) As Single
+        Using dialog As New FontDialog
+            dialog.Font = New Font(fontDialog.Font.FontFamily, size, fontDialog.Font.Style)
+            Return dialog.Font.Size
+        End Using
+    End Function
+
     ''' <summary>Runs start and returns the text of any modal box it opened, closing the box.</summary>
     Friend Function ModalShownBy(ByVal start As Action) As String
         Return WithModal(start, Sub(box) Answer(box, DialogResult.Cancel))
