@@ -15,7 +15,7 @@ Public Class Cartellini
         Inherits TypedTable(Of CartellinoRow)
 
         Public Sub New()
-            MyBase.New("Cartellino", {"NumCartellini", "ChSize", "DummyReturn"}, {"TextCartellino", "Color", "Font", "Style"})
+            MyBase.New("Cartellino", {"NumCartellini", "TextCartellino", "ChSize", "Color", "Font", "Style", "DummyReturn"}, {"NumCartellini", "ChSize", "DummyReturn"})
         End Sub
     End Class
 

@@ -15,7 +15,7 @@ Public Class CartelliniQuadra
         Inherits TypedTable(Of PulsantieraRow)
 
         Public Sub New()
-            MyBase.New("Pulsantiera", {"NumCartellini", "ChSizeA", "ChSizeB", "ChSizeC", "ChSizeD"}, {"TextCartellinoA", "TextCartellinoB", "TextCartellinoC", "TextCartellinoD"})
+            MyBase.New("Pulsantiera", {"NumCartellini", "TextCartellinoA", "TextCartellinoB", "TextCartellinoC", "TextCartellinoD", "ChSizeA", "ChSizeB", "ChSizeC", "ChSizeD"}, {"NumCartellini", "ChSizeA", "ChSizeB", "ChSizeC", "ChSizeD"})
         End Sub
     End Class
 

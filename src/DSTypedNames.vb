@@ -15,7 +15,7 @@ Public Class DSTypedNames
         Inherits TypedTable(Of NameRow)
 
         Public Sub New()
-            MyBase.New("Name", {}, {"Utente"})
+            MyBase.New("Name", {"Utente"}, New String() {})
         End Sub
     End Class
 

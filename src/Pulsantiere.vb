@@ -16,7 +16,7 @@ Public Class Pulsantiere
         Inherits TypedTable(Of PulsantieraRow)
 
         Public Sub New()
-            MyBase.New("Pulsantiera", {"NumCartellini"}, {"FontType", "FontColor", "TextPulsantiera", "TextCartellinoA", "TextCartellinoB", "TextCartellinoC", "TextCartellinoD", "TextCartellinoE", "TextCartellinoF", "TipoPulsantiera"})
+            MyBase.New("Pulsantiera", {"FontType", "FontColor", "TextPulsantiera", "TextCartellinoA", "TextCartellinoB", "TextCartellinoC", "TextCartellinoD", "TextCartellinoE", "TextCartellinoF", "NumCartellini", "TipoPulsantiera"}, {"NumCartellini"})
         End Sub
     End Class
 

@@ -5,13 +5,11 @@
 Public MustInherit Class TypedTable(Of TRow As DataRow)
     Inherits DataTable
 
-    Protected Sub New(ByVal tableName As String, ByVal intColumns As String(), ByVal stringColumns As String())
+    ''' <summary>The columns in their order: those named in intColumns hold integers, the others text.</summary>
+    Protected Sub New(ByVal tableName As String, ByVal columnNames As String(), ByVal intColumns As String())
         MyBase.New(tableName)
-        For Each column As String In stringColumns
-            Columns.Add(column, GetType(String))
-        Next
-        For Each column As String In intColumns
-            Columns.Add(column, GetType(Integer))
+        For Each column As String In columnNames
+            Columns.Add(column, If(Array.IndexOf(intColumns, column) >= 0, GetType(Integer), GetType(String)))
         Next
     End Sub
 
