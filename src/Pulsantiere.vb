@@ -21,7 +21,7 @@ Public Class Pulsantiere
     End Class
 
     Public Class PulsantieraRow
-        Inherits DataRow
+        Inherits PanelRow
 
         Friend Sub New(ByVal builder As DataRowBuilder)
             MyBase.New(builder)
@@ -54,42 +54,6 @@ Public Class Pulsantiere
             End Set
         End Property
 
-        Public Property TextCartellinoA As String
-            Get
-                Return CStr(Me("TextCartellinoA"))
-            End Get
-            Set(ByVal value As String)
-                Me("TextCartellinoA") = value
-            End Set
-        End Property
-
-        Public Property TextCartellinoB As String
-            Get
-                Return CStr(Me("TextCartellinoB"))
-            End Get
-            Set(ByVal value As String)
-                Me("TextCartellinoB") = value
-            End Set
-        End Property
-
-        Public Property TextCartellinoC As String
-            Get
-                Return CStr(Me("TextCartellinoC"))
-            End Get
-            Set(ByVal value As String)
-                Me("TextCartellinoC") = value
-            End Set
-        End Property
-
-        Public Property TextCartellinoD As String
-            Get
-                Return CStr(Me("TextCartellinoD"))
-            End Get
-            Set(ByVal value As String)
-                Me("TextCartellinoD") = value
-            End Set
-        End Property
-
         Public Property TextCartellinoE As String
             Get
                 Return CStr(Me("TextCartellinoE"))
@@ -105,15 +69,6 @@ Public Class Pulsantiere
             End Get
             Set(ByVal value As String)
                 Me("TextCartellinoF") = value
-            End Set
-        End Property
-
-        Public Property NumCartellini As Integer
-            Get
-                Return CInt(Me("NumCartellini"))
-            End Get
-            Set(ByVal value As Integer)
-                Me("NumCartellini") = value
             End Set
         End Property
 

@@ -33,3 +33,60 @@ Public MustInherit Class TypedTable(Of TRow As DataRow)
         Return CType(Activator.CreateInstance(GetType(TRow), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, New Object() {builder}, Nothing), DataRow)
     End Function
 End Class
+
+''' <summary>
+''' The columns that a panel row of Pulsantiere and of CartelliniQuadra share: the label count and
+''' the texts of labels A to D.
+''' </summary>
+Public MustInherit Class PanelRow
+    Inherits DataRow
+
+    Protected Sub New(ByVal builder As DataRowBuilder)
+        MyBase.New(builder)
+    End Sub
+
+    Public Property NumCartellini As Integer
+        Get
+            Return CInt(Me("NumCartellini"))
+        End Get
+        Set(ByVal value As Integer)
+            Me("NumCartellini") = value
+        End Set
+    End Property
+
+    Public Property TextCartellinoA As String
+        Get
+            Return CStr(Me("TextCartellinoA"))
+        End Get
+        Set(ByVal value As String)
+            Me("TextCartellinoA") = value
+        End Set
+    End Property
+
+    Public Property TextCartellinoB As String
+        Get
+            Return CStr(Me("TextCartellinoB"))
+        End Get
+        Set(ByVal value As String)
+            Me("TextCartellinoB") = value
+        End Set
+    End Property
+
+    Public Property TextCartellinoC As String
+        Get
+            Return CStr(Me("TextCartellinoC"))
+        End Get
+        Set(ByVal value As String)
+            Me("TextCartellinoC") = value
+        End Set
+    End Property
+
+    Public Property TextCartellinoD As String
+        Get
+            Return CStr(Me("TextCartellinoD"))
+        End Get
+        Set(ByVal value As String)
+            Me("TextCartellinoD") = value
+        End Set
+    End Property
+End Class
