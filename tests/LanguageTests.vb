@@ -51,20 +51,16 @@ Public Class LanguageTests
         Assert.StartsWith("Achtung", warnings(0))
     End Sub
 
-    <Theory>
-    <InlineData("it")>
-    <InlineData("fr")>
-    <InlineData("de")>
-    <InlineData("nl")>
-    <InlineData("pt")>
-    <InlineData("es")>
-    Public Sub EverySatelliteHoldsEveryKeyOfTheNeutralTexts(ByVal language As String)
-        Dim program As Reflection.Assembly = GetType(FormView).Assembly
-        Dim neutral As ResourceSet = New ResourceManager("Art1235.UserMessage", program).GetResourceSet(CultureInfo.InvariantCulture, True, False)
-        Dim satellite As ResourceSet = New ResourceManager("Art1235.UserMessage", program).GetResourceSet(New CultureInfo(language), True, False)
-        Assert.NotNull(satellite)
-        For Each entry As DictionaryEntry In neutral
-            Assert.False(String.IsNullOrEmpty(satellite.GetString(CStr(entry.Key))), language & ": " & CStr(entry.Key))
+    <Fact>
+    Public Sub EverySatelliteHoldsEveryKeyOfTheNeutralTexts()
+        Dim texts As New ResourceManager("Art1235.UserMessage", GetType(FormView).Assembly)
+        Dim neutral As ResourceSet = texts.GetResourceSet(CultureInfo.InvariantCulture, True, False)
+        For Each language As String In {"it", "fr", "de", "nl", "pt", "es"}
+            Dim satellite As ResourceSet = texts.GetResourceSet(New CultureInfo(language), True, False)
+            Assert.NotNull(satellite)
+            For Each entry As DictionaryEntry In neutral
+                Assert.False(String.IsNullOrEmpty(satellite.GetString(CStr(entry.Key))), language & ": " & CStr(entry.Key))
+            Next
         Next
     End Sub
 
