@@ -68,14 +68,6 @@ Public Class LabelSizeRulesTests
         Assert.Equal(Alignment.DefaultAlign, CallForm(form, "GetAlignment"))
     End Sub
 
-    Private Sub AddQuadra(ByVal page As Integer, ByVal button As Button, ByVal ParamArray boxesAndTexts() As Object)
-        form.TabQuadra.SelectedIndex = page
-        For i As Integer = 0 To boxesAndTexts.Length - 1 Step 2
-            CType(boxesAndTexts(i), TextBox).Text = CStr(boxesAndTexts(i + 1))
-        Next
-        button.PerformClick()
-    End Sub
-
     Private Function QuadraFit(ByVal text As String, ByVal height As Integer) As Integer
         Dim rows As Integer
         Return form.RecuperMaxDimensioneFont(rows, text, form.fontDialog.Font, height, 4125, height, height, height)
@@ -85,7 +77,7 @@ Public Class LabelSizeRulesTests
     Public Sub QuadraRowsFitEachLabelAndSkipEmptyOnes()
         form.BtnNewFile.PerformClick()
         form.cbModules.SelectedIndex = 0
-        AddQuadra(2, form.btnSaveInsertQuadra4, form.TBQuadra4A, "Rossi", form.TBQuadra4C, "Verdi")
+        SavePanel(form, 2, form.btnSaveInsertQuadra4, form.TBQuadra4A, "Rossi", form.TBQuadra4C, "Verdi")
         form.CBAutoSizeText.Checked = True
         CallForm(form, "FillDatasetQuadra", 4695, 4125, 2100, 1080)
         Dim row As CartelliniQuadra.PulsantieraRow = form.DatasetCartelliniQuadra.Pulsantiera(0)
@@ -99,8 +91,8 @@ Public Class LabelSizeRulesTests
     Public Sub QuadraAutoMinimumTakesTheSmallestFitOfAllPanels()
         form.BtnNewFile.PerformClick()
         form.cbModules.SelectedIndex = 0
-        AddQuadra(0, form.btnSaveInsertQuadra1, form.TBQuadra1, "Rossi")
-        AddQuadra(1, form.btnSaveInsertQuadra2, form.TBQuadra2A, "Rossi Mario Giovanni", form.TBQuadra2B, "B")
+        SavePanel(form, 0, form.btnSaveInsertQuadra1, form.TBQuadra1, "Rossi")
+        SavePanel(form, 1, form.btnSaveInsertQuadra2, form.TBQuadra2A, "Rossi Mario Giovanni", form.TBQuadra2B, "B")
         Dim smallest As Integer = Math.Min(QuadraFit("Rossi", 4695), QuadraFit("Rossi Mario Giovanni", 2100))
         form.CBAutoMinSizeText.Checked = True
         CallForm(form, "FillDatasetQuadra", 4695, 4125, 2100, 1080)

@@ -26,10 +26,7 @@ Public Class MainWindowTests
 
     Private Sub AddQuadra2(ByVal a As String, ByVal b As String)
         form.cbModules.SelectedIndex = 0
-        form.TabQuadra.SelectedIndex = 1
-        form.TBQuadra2A.Text = a
-        form.TBQuadra2B.Text = b
-        form.btnSaveInsertQuadra2.PerformClick()
+        SavePanel(form, 1, form.btnSaveInsertQuadra2, form.TBQuadra2A, a, form.TBQuadra2B, b)
     End Sub
 
     Private Function WriteFile(ByVal name As String, ByVal xml As String) As String

@@ -10,25 +10,13 @@ Public Class PanelRulesTests
         form.Close()
     End Sub
 
-    Private Sub Save(ByVal tab As TabControl, ByVal page As Integer, ByVal button As Button, ByVal ParamArray texts() As KeyValuePair(Of TextBox, String))
-        tab.SelectedIndex = page
-        For Each entry In texts
-            entry.Key.Text = entry.Value
-        Next
-        button.PerformClick()
-    End Sub
-
-    Private Function Typed(ByVal box As TextBox, ByVal value As String) As KeyValuePair(Of TextBox, String)
-        Return New KeyValuePair(Of TextBox, String)(box, value)
-    End Function
-
     <Fact>
     Public Sub ASelectedPanelIsOverwrittenAndNoSelectionInserts()
         form.BtnNewFile.PerformClick()
-        Save(form.tabControl, 0, form.btnSaveInsert6, Typed(form.TBCartellinoA6, "A"), Typed(form.TBCartellinoF6, "F"))
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "A", form.TBCartellinoF6, "F")
         form.btnFirst.PerformClick()
         form.BtnModify.PerformClick()
-        Save(form.tabControl, 1, form.btnSaveInsert3, Typed(form.TBCartellinoA3, "Tre"))
+        SavePanel(form, 1, form.btnSaveInsert3, form.TBCartellinoA3, "Tre")
         Dim row As Pulsantiere.PulsantieraRow = form.DatasetPulsantiere.Pulsantiera(0)
         Assert.Equal(1, form.DatasetPulsantiere.Pulsantiera.Count)
         Assert.Equal(3, row.NumCartellini)
@@ -36,7 +24,7 @@ Public Class PanelRulesTests
         Assert.Equal(1, form.treeViewPulsantiere.Nodes(0).ImageIndex)
         Assert.Equal(3, form.treeViewPulsantiere.Nodes(0).Nodes.Count)
         form.BtnNew.PerformClick()
-        Save(form.tabControl, 2, form.btnSaveInsert1, Typed(form.TBCartellinoA1, "Uno"))
+        SavePanel(form, 2, form.btnSaveInsert1, form.TBCartellinoA1, "Uno")
         Assert.Equal(2, form.DatasetPulsantiere.Pulsantiera.Count)
         Assert.Equal("2", form.DatasetPulsantiere.Pulsantiera(1).TextPulsantiera)
         Assert.Equal("0/2", form.tBShowCurrRec.Text)
@@ -46,7 +34,7 @@ Public Class PanelRulesTests
     Public Sub QuadraPanelsKeepTheirTypeAndOnlyTheirLabels()
         form.BtnNewFile.PerformClick()
         form.cbModules.SelectedIndex = 0
-        Save(form.TabQuadra, 2, form.btnSaveInsertQuadra4, Typed(form.TBQuadra4A, "A"), Typed(form.TBQuadra4D, "D"))
+        SavePanel(form, 2, form.btnSaveInsertQuadra4, form.TBQuadra4A, "A", form.TBQuadra4D, "D")
         Dim row As Pulsantiere.PulsantieraRow = form.DatasetPulsantiere.Pulsantiera(0)
         Assert.Equal("Quadra", row.TipoPulsantiera)
         Assert.Equal(4, row.NumCartellini)
@@ -59,10 +47,10 @@ Public Class PanelRulesTests
     <Fact>
     Public Sub OneLabelPanelsOpenOnTheirOwnPageByIcon()
         form.BtnNewFile.PerformClick()
-        Save(form.tabControl, 2, form.btnSaveInsert1, Typed(form.TBCartellinoA1, "iKall"))
+        SavePanel(form, 2, form.btnSaveInsert1, form.TBCartellinoA1, "iKall")
         form.cbModules.SelectedIndex = 0
-        Save(form.TabQuadra, 0, form.btnSaveInsertQuadra1, Typed(form.TBQuadra1, "Quadra"))
-        Save(form.TabQuadra, 2, form.btnSaveInsertQuadra4, Typed(form.TBQuadra4A, "Four"))
+        SavePanel(form, 0, form.btnSaveInsertQuadra1, form.TBQuadra1, "Quadra")
+        SavePanel(form, 2, form.btnSaveInsertQuadra4, form.TBQuadra4A, "Four")
         Assert.Equal(14, form.treeViewPulsantiere.Nodes(1).ImageIndex)
         form.btnFirst.PerformClick()
         Assert.True(form.tabControl.Visible)
@@ -88,8 +76,8 @@ Public Class PanelRulesTests
         Assert.Equal("0/0", form.tBShowCurrRec.Text)
         form.btnNext.PerformClick()
         Assert.Equal("0/0", form.tBShowCurrRec.Text)
-        Save(form.tabControl, 0, form.btnSaveInsert6, Typed(form.TBCartellinoA6, "1"))
-        Save(form.tabControl, 0, form.btnSaveInsert6, Typed(form.TBCartellinoA6, "2"))
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "1")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "2")
         form.btnPrev.PerformClick()
         Assert.Equal("1/2", form.tBShowCurrRec.Text)
         form.btnPrev.PerformClick()

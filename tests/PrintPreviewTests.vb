@@ -18,14 +18,6 @@ Public Class PrintPreviewTests
         form.Close()
     End Sub
 
-    Private Sub AddPanel(ByVal page As Integer, ByVal button As Button, ByVal ParamArray boxesAndTexts() As Object)
-        If form.TabQuadra.Visible Then form.TabQuadra.SelectedIndex = page Else form.tabControl.SelectedIndex = page
-        For i As Integer = 0 To boxesAndTexts.Length - 1 Step 2
-            CType(boxesAndTexts(i), TextBox).Text = CStr(boxesAndTexts(i + 1))
-        Next
-        button.PerformClick()
-    End Sub
-
     ''' <summary>Presses the preview button and reads the modal preview window before closing it.</summary>
     Private Sub Preview()
         WithModal(Sub() form.btnPrintPreview.PerformClick(),
@@ -52,8 +44,8 @@ Public Class PrintPreviewTests
 
     <Fact>
     Public Sub FreePaperShowsEveryPanelWithTheLabelsInsideTheMargins()
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "A", form.TBCartellinoB6, "B")
-        AddPanel(2, form.btnSaveInsert1, form.TBCartellinoA1, "Uno")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "A", form.TBCartellinoB6, "B")
+        SavePanel(form, 2, form.btnSaveInsert1, form.TBCartellinoA1, "Uno")
         form.RBCartaLibera.PerformClick()
         Preview()
         Dim report As ReportPulsantiere = Assert.IsType(Of ReportPulsantiere)(shown)
@@ -68,7 +60,7 @@ Public Class PrintPreviewTests
 
     <Fact>
     Public Sub IKallSixLabelSheetWithAutosizeFitsEachLabel()
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoB6, "", form.TBCartellinoC6, "Rossi Mario Giovanni")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoB6, "", form.TBCartellinoC6, "Rossi Mario Giovanni")
         form.CBAutoSizeText.Checked = True
         Preview()
         Dim report As ReportCartellini6Pulsanti = Assert.IsType(Of ReportCartellini6Pulsanti)(shown)
@@ -86,7 +78,7 @@ Public Class PrintPreviewTests
     <Fact>
     Public Sub IKallMetalSixLabelSheetOffsetsOddAndEvenLabels()
         form.cbModules.SelectedIndex = 2
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoB6, "Bianchi")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoB6, "Bianchi")
         Preview()
         Dim report As ReportCartellini6Pulsanti = Assert.IsType(Of ReportCartellini6Pulsanti)(shown)
         Dim heights() As Integer = {1575 - 60, 1181 - 60, 787 - 60, 393 - 60}
@@ -101,7 +93,7 @@ Public Class PrintPreviewTests
     <Fact>
     Public Sub Analog316SixLabelSheetWithAutoMinimumSharesOneSize()
         form.cbModules.SelectedIndex = 3
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoB6, "Rossi Mario Giovanni")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoB6, "Rossi Mario Giovanni")
         form.CBAutoMinSizeText.Checked = True
         Dim labelNumb As Integer
         Dim smallest As Integer = Math.Min(Fit(labelNumb, "Rossi", 1515, 2025, 1121, 727, 333), Fit(labelNumb, "Rossi Mario Giovanni", 1515, 2025, 1121, 727, 333))
@@ -117,7 +109,7 @@ Public Class PrintPreviewTests
     <Fact>
     Public Sub VandalcomSixLabelSheetTakesTheAlignment()
         form.cbModules.SelectedIndex = 4
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi")
         form.RBtnLeftAlign.PerformClick()
         Preview()
         Dim report As ReportCartellini6Pulsanti_Vandalcom = Assert.IsType(Of ReportCartellini6Pulsanti_Vandalcom)(shown)
@@ -130,8 +122,8 @@ Public Class PrintPreviewTests
     <Fact>
     Public Sub ThreeLabelSheetForIKallMetalMovesTheMetalFields()
         form.cbModules.SelectedIndex = 2
-        AddPanel(1, form.btnSaveInsert3, form.TBCartellinoA3, "Rossi", form.TBCartellinoB3, "Bianchi", form.TBCartellinoC3, "Verdi")
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Six")
+        SavePanel(form, 1, form.btnSaveInsert3, form.TBCartellinoA3, "Rossi", form.TBCartellinoB3, "Bianchi", form.TBCartellinoC3, "Verdi")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Six")
         form.RBCarta3Pulsanti.PerformClick()
         Preview()
         Dim report As REportCartellini3Pulsanti = Assert.IsType(Of REportCartellini3Pulsanti)(shown)
@@ -144,7 +136,7 @@ Public Class PrintPreviewTests
     <Fact>
     Public Sub SingleModuleSheetForVandalcomUsesItsOwnReport()
         form.cbModules.SelectedIndex = 4
-        AddPanel(2, form.btnSaveInsert1, form.TBCartellinoA1, "Rossi")
+        SavePanel(form, 2, form.btnSaveInsert1, form.TBCartellinoA1, "Rossi")
         form.RBCartaModuloSingolo.PerformClick()
         Preview()
         Dim report As ReportCartellinoSingolo_Vandalcom = Assert.IsType(Of ReportCartellinoSingolo_Vandalcom)(shown)
@@ -155,7 +147,7 @@ Public Class PrintPreviewTests
 
     <Fact>
     Public Sub DymoTapeKeepsTheFieldsAsDesigned()
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoC6, "Verdi")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi", form.TBCartellinoC6, "Verdi")
         form.RBDymo24_6Pulsanti.PerformClick()
         Preview()
         Dim report As ReportCartellini6Pulsanti_Dymo24 = Assert.IsType(Of ReportCartellini6Pulsanti_Dymo24)(shown)
@@ -168,9 +160,9 @@ Public Class PrintPreviewTests
 
     <Fact>
     Public Sub QuadraSheetHasOneRowPerQuadraPanel()
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Six")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Six")
         form.cbModules.SelectedIndex = 0
-        AddPanel(1, form.btnSaveInsertQuadra2, form.TBQuadra2A, "Uno", form.TBQuadra2B, "Due")
+        SavePanel(form, 1, form.btnSaveInsertQuadra2, form.TBQuadra2A, "Uno", form.TBQuadra2B, "Due")
         Preview()
         Dim report As ReportQuadra = Assert.IsType(Of ReportQuadra)(shown)
         Assert.Same(form.DatasetCartelliniQuadra.Pulsantiera, boundTable)
@@ -185,7 +177,7 @@ Public Class PrintPreviewTests
 
     <Fact>
     Public Sub J16_SizeButtonsAndBorderBoxChangeTheLabelFields()
-        AddPanel(0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi")
+        SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi")
         form.RBCartaLibera.PerformClick()
         Dim size As Single = form.fontDialog.Font.Size
         Dim sizes As New List(Of Single)

@@ -16,6 +16,18 @@ Friend Module Ui
         Return form
     End Function
 
+    ''' <summary>
+    ''' Enters a panel as a user does: picks the page of the tab control on show, types each text in
+    ''' its box (box, text, box, text ...) and presses the page's save button.
+    ''' </summary>
+    Friend Sub SavePanel(ByVal form As FormView, ByVal page As Integer, ByVal button As Button, ByVal ParamArray boxesAndTexts() As Object)
+        If form.TabQuadra.Visible Then form.TabQuadra.SelectedIndex = page Else form.tabControl.SelectedIndex = page
+        For i As Integer = 0 To boxesAndTexts.Length - 1 Step 2
+            CType(boxesAndTexts(i), TextBox).Text = CStr(boxesAndTexts(i + 1))
+        Next
+        button.PerformClick()
+    End Sub
+
     ''' <summary>Calls a member of the form that the program itself calls, whatever its access.</summary>
     Friend Function CallForm(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Dim method As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
