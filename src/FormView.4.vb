@@ -653,6 +653,8 @@ Partial Public Class FormView
 
         Else
             ' When no sheet option is checked, no preview is shown.
+            rptPreview.Dispose()
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -703,7 +705,7 @@ Partial Public Class FormView
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here
         ' explicitly.
         rptPreview.Dispose()
-        ' The cursor returns to Default only on this path after the preview closes.
+        ' The cursor returns to Default once the preview closes.
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -283,7 +283,7 @@ Partial Public Class FormView
     Private Sub FillDatasetQuadra(ByVal MaxAltezzaInTwip1Cartellino As Integer, ByVal MaxLarghezzaInTwip As Integer, ByVal MaxAltezzaInTwip2Cartellini As Integer, ByVal MaxAltezzaInTwip4Cartellini As Integer)
         Dim MaxDimensioneFont As Integer = 1
         ' 1000 is only a starting point for the running minimum. If no Quadra row holds any label
-        ' text, it survives and the new font below is built at 1000 points.
+        ' text, it survives and the dialog font is left as it is.
         Dim MinDimensioneFont As Integer = 1000
         Dim Dimensione As Integer = 0
 
@@ -336,7 +336,7 @@ Partial Public Class FormView
             ' chosen size; family and style are kept.
             Dim NewFont As New System.Drawing.Font(fontDialog.Font.FontFamily, MinDimensioneFont, fontDialog.Font.Style)
 
-            fontDialog.Font = NewFont
+            If MinDimensioneFont < 1000 Then fontDialog.Font = NewFont
 
             LoadFontParameters()
 

@@ -27,7 +27,7 @@ Partial Public Class FormView
         DatasetCartellini.Clear()
 
         ' An empty result leaves the label table empty. With the minimum-size option set, it also
-        ' sets the font size to 1000.
+        ' leaves the font size as it was.
         Dim vuotoRowA() As Pulsantiere.PulsantieraRow = CType(DatasetPulsantiere.Pulsantiera.Select("NumCartellini = 6"), Pulsantiere.PulsantieraRow())
         Dim vuotoRow As Pulsantiere.PulsantieraRow
         Dim vuotoRowCont As Pulsantiere.PulsantieraRow
@@ -115,11 +115,11 @@ Partial Public Class FormView
             Next
             ' The shared size replaces the dialog font before the fill loop runs, so the fill pass
             ' below measures every label with this reduced font, not the one the user picked. If
-            ' no label on these panels has text, maxFont stays at 1000 and that becomes the font
-            ' size. The new Font keeps family and style but is built in points, and the integer
+            ' no label on these panels has text, maxFont stays at 1000 and the font is left as it
+            ' is. The new Font keeps family and style but is built in points, and the integer
             ' size becomes a Single. This line sits outside the Try, so an exception from the Font
             ' constructor reaches the caller instead of the message box.
-            fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
+            If maxFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
             LoadFontParameters()
         End If
 
@@ -137,7 +137,7 @@ Partial Public Class FormView
                     If CBAutoSizeText.Checked = True Then
                         ' With auto-size on, each label gets its own size. It is measured with the
                         ' current dialog font, which the minimum-size pass may already have
-                        ' reduced. In that branch dummyCartellini is passed in but not reassigned.
+                        ' reduced. It also sets dummyCartellini, passed ByRef, to the label's rows.
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
                                                                         vuotoRowCont.TextCartellinoA, _
                                                                         fontDialog.Font, _
@@ -416,8 +416,8 @@ Partial Public Class FormView
                 End If
             Next
             ' As in the six-button fill: the size applies to the dialog font before the fill,
-            ' becomes 1000 when every label is empty, and is set outside the Try.
-            fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
+            ' is not applied when every label is empty, and is set outside the Try.
+            If maxFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
             LoadFontParameters()
         End If
 
@@ -569,8 +569,8 @@ Partial Public Class FormView
                 End If
             Next
             ' The single-label case follows the same rule. If all texts are empty the size is
-            ' 1000, and this line is outside the Try.
-            fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
+            ' kept, and this line is outside the Try.
+            If maxFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
             LoadFontParameters()
         End If
 

@@ -62,6 +62,7 @@ Partial Public Class FormView
             Me.DatasetPulsantiere.WriteXml(Me.saveFileDialog.FileName)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
+            Exit Sub
         End Try
         Me.Text = Application.ProductName + " - " + System.IO.Path.GetFileName(Me.saveFileDialog.FileName)
 
@@ -129,7 +130,8 @@ Partial Public Class FormView
                 fontType = pulsantieraParameter.Substring(startIndex, (endIndex - startIndex))
 
                 ' The same search on "Size=" gives "8", or "14.25" for a fractional size.
-                ' Convert.ToSingle below turns this text into the point size, fraction included.
+                ' Convert.ToSingle below turns this text into the point size, fraction included,
+                ' reading the decimal point whatever the culture's decimal mark.
                 startIndex = (pulsantieraParameter.IndexOf("Size=") + 5)
                 endIndex = (pulsantieraParameter.IndexOf(",", startIndex))
                 size = pulsantieraParameter.Substring(startIndex, (endIndex - startIndex))
@@ -141,7 +143,7 @@ Partial Public Class FormView
                 endIndex = (pulsantieraParameter.IndexOf("]", startIndex))
                 fontColor = pulsantieraParameter.Substring(startIndex, (endIndex - startIndex))
 
-                Me.fontDialog.Font = New System.Drawing.Font(fontType, Convert.ToSingle(size.ToString))
+                Me.fontDialog.Font = New System.Drawing.Font(fontType, Convert.ToSingle(size.ToString, Globalization.CultureInfo.InvariantCulture))
                 Me.fontDialog.Color = Color.FromName(fontColor)
                 Me.LoadFontParameters()
             End If
@@ -318,7 +320,8 @@ Partial Public Class FormView
 
     ''' <summary>
     ''' Only panel nodes (those with children) can be selected. A click or key press on a label node
-    ''' is cancelled. The expanded panel is collapsed before the new one opens.
+    ''' is cancelled, and so is the selection the tree makes itself when it takes the focus with a
+    ''' label node at its top. The expanded panel is collapsed before the new one opens.
     ''' </summary>
     Private Sub treeViewPulsantiere_BeforeSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles treeViewPulsantiere.BeforeSelect
         If (e.Action = TreeViewAction.ByKeyboard Or e.Action = TreeViewAction.ByMouse) Then
@@ -328,7 +331,9 @@ Partial Public Class FormView
                 e.Cancel = True
             End If
         ElseIf (e.Action = TreeViewAction.Unknown) Then
-            If Me.treeViewPulsantiere.SelectedNode Is Nothing Then
+            If e.Node.Parent IsNot Nothing Then
+                e.Cancel = True
+            ElseIf Me.treeViewPulsantiere.SelectedNode Is Nothing Then
                 If Me.treeViewPulsantiere.GetNodeCount(False) > 0 AndAlso e.Node Is Me.treeViewPulsantiere.Nodes(0) Then
                     Me.treeViewPulsantiere.Refresh()
                     Me.LoadCurrentRecord(e.Node.Index)

@@ -112,6 +112,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub J5_TheTreeTakesNoLabelNodeAsSelectionSoSavingAddsAPanel()
+        form.BtnNewFile.PerformClick()
+        AddPanel6("Rossi", "Bianchi")
+        AddPanel6("Neri")
+        form.BtnNew.PerformClick()
+        ' As the tree selects its top node on taking the focus, here a label node of panel 1.
+        form.treeViewPulsantiere.SelectedNode = form.treeViewPulsantiere.Nodes(0).Nodes(1)
+        Assert.Null(form.treeViewPulsantiere.SelectedNode)
+        AddPanel6("Verdi")
+        Assert.Equal(3, form.DatasetPulsantiere.Pulsantiera.Count)
+        Assert.Equal("Neri", form.DatasetPulsantiere.Pulsantiera(1).TextCartellinoA)
+        Assert.Equal(0, form.treeViewPulsantiere.Nodes(0).Nodes(1).Nodes.Count)
+        Assert.Equal({"Verdi", "", "", "", "", ""}, Children(2))
+    End Sub
+
+    <Fact>
     Public Sub J6_DeleteAsksAndOkRemovesThePanelAndRenumbers()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
@@ -266,6 +282,15 @@ Public Class MainWindowTests
         Assert.Equal("Red", form.fontDialog.Color.Name)
         Assert.Equal(2, form.tabControl.SelectedIndex)
         Assert.Equal("Rossi", form.TBCartellinoA1.Text)
+        ' The same file where the decimal mark is a comma.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            ConfirmFile(form.openFileDialog, file)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.InRange(form.fontDialog.Font.Size, 14.0!, 14.25!)
     End Sub
 
     <Fact>

@@ -107,6 +107,17 @@ Public Class PrintPreviewTests
     End Sub
 
     <Fact>
+    Public Sub AutoMinimumWithNoLabelForTheSheetKeepsTheFont()
+        SavePanel(form, 1, form.btnSaveInsert3, form.TBCartellinoA3, "Rossi")
+        form.CBAutoMinSizeText.Checked = True
+        Dim size As Single = form.fontDialog.Font.Size
+        Preview()
+        Assert.Empty(Rows())
+        Assert.Equal(size, form.fontDialog.Font.Size)
+        Assert.Equal(size, form.TBCartellinoA6.Font.Size)
+    End Sub
+
+    <Fact>
     Public Sub VandalcomSixLabelSheetTakesTheAlignment()
         form.cbModules.SelectedIndex = 4
         SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi")
