@@ -18,8 +18,8 @@ Partial Public Class FormView
         Dim LabelTesto As String 'Variabile che assorbe tutto il testo incluso "vbLf" in un'unica linea (al posto del vbLf uso questo simbolo: //
         Dim FontHeightControl As Integer
         Dim FontWidthControl As Integer
-        Dim Troppo_Strettoc As Integer = 4
-        Dim Troppo_Strettot As Integer = 3
+        Dim DimensioneTesto As Integer = 4
+        Dim DimensioneSpazio As Integer = 3
         Dim MaxFontWOver As Integer 'Dichiaro la variabile che utilizzerò per il loop
         Dim NumerodiRighe As Integer = 1
         Dim AltezzaMax As Integer
@@ -70,8 +70,8 @@ Partial Public Class FormView
         'ok ora eccomi nel pieno del loop
         Do
             NotOverFlow = False
-            Label1.Font = New Font(MioFont.FontFamily, Troppo_Strettoc, MioFont.Style)
-            Label2.Font = New System.Drawing.Font(MioFont.FontFamily, Troppo_Strettot, MioFont.Style) 'per sicurezza faccio anche il confronto sulla larghezza andando avanti anche con questa
+            Label1.Font = New Font(MioFont.FontFamily, DimensioneTesto, MioFont.Style)
+            Label2.Font = New System.Drawing.Font(MioFont.FontFamily, DimensioneSpazio, MioFont.Style) 'per sicurezza faccio anche il confronto sulla larghezza andando avanti anche con questa
             Label1.Refresh() 'Refresh the label
             'Determine font height and width
             FontHeightControl = Label1.Height
@@ -83,21 +83,21 @@ Partial Public Class FormView
                 ' The first size that overflows ends the search, so the result is the last size
                 ' that fitted. If 12 fits and 13 does not, 12 is returned. If even size 4
                 ' overflows, 3 is returned.
-                MaxFontWOver = Troppo_Strettoc - 1 'Il -1 lo faccio perchè poi ripristino fontsize a maxfont
+                MaxFontWOver = DimensioneTesto - 1 'Il -1 lo faccio perchè poi ripristino fontsize a maxfont
                 'Eccomi fuori nel caso l'attuale valore superi il limite di altezza o larghezza, Dimensione attuale
-                Label1.Font = New Font(MioFont.FontFamily, Troppo_Strettoc - 1, MioFont.Style)
-                Label2.Font = New Font(MioFont.FontFamily, Troppo_Strettot - 1, MioFont.Style)
+                Label1.Font = New Font(MioFont.FontFamily, DimensioneTesto - 1, MioFont.Style)
+                Label2.Font = New Font(MioFont.FontFamily, DimensioneSpazio - 1, MioFont.Style)
                 Exit Do
             Else
                 If NotOverFlow = False Then
-                    MaxFontWOver = Troppo_Strettoc
-                    Troppo_Strettoc += 1
+                    MaxFontWOver = DimensioneTesto
+                    DimensioneTesto += 1
                     ' The spacer follows at half the size, rounded down by integer division: size
                     ' 9 gives a spacer of 4.
-                    Troppo_Strettot = Troppo_Strettoc \ 2
+                    DimensioneSpazio = DimensioneTesto \ 2
                 End If
             End If
-        Loop While Troppo_Strettoc < 300
+        Loop While DimensioneTesto < 300
 
         ' Tries 4 rows first, then 3, then 2, and keeps the first limit that both the label height
         ' and line height times row count stay strictly under. If none fits, LabelNumb stays at
@@ -475,13 +475,13 @@ Partial Public Class FormView
     End Sub
 
     Private Sub MenuItemAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemAbout.Click
-        Dim AboutButton As New FormAbout
+        Dim AboutForm As New FormAbout
         ' The warning texts follow the language picked in the menu, through FormCultureInfo.
-        AboutButton.Label4.Text = FormResourceManager.GetString("FormAbout_LabelWarning_3_X", FormCultureInfo)
-        AboutButton.Label5.Text = FormResourceManager.GetString("FormAbout_LabelWarning_2_1", FormCultureInfo)
+        AboutForm.Label4.Text = FormResourceManager.GetString("FormAbout_LabelWarning_3_X", FormCultureInfo)
+        AboutForm.Label5.Text = FormResourceManager.GetString("FormAbout_LabelWarning_2_1", FormCultureInfo)
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-        AboutButton.ShowDialog()
-        AboutButton.Dispose()
+        AboutForm.ShowDialog()
+        AboutForm.Dispose()
     End Sub
 
 #End Region

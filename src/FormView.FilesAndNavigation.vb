@@ -98,7 +98,7 @@ Partial Public Class FormView
     Private Sub openFileDialog_FileOk(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles openFileDialog.FileOk
 
         Dim namerow As DSTypedNames.NameRow
-        Dim firstTime As Boolean = False
+        Dim rowAdded As Boolean = False
         Dim pulsantieraRow As Pulsantiere.PulsantieraRow
 
         Dim fontType As String
@@ -166,7 +166,7 @@ Partial Public Class FormView
                         ' example, 8 names give one full row and a second row with A and B filled
                         ' and C to F empty.
                         If index Mod 6 = 0 Then
-                            firstTime = False
+                            rowAdded = False
                             pulsantieraRow = CType(Me.DatasetPulsantiere.Pulsantiera.NewRow, Pulsantiere.PulsantieraRow)
                             ' The row text is its 1-based number in the table, matching the
                             ' numbering the tree gives its nodes.
@@ -196,13 +196,13 @@ Partial Public Class FormView
                             DatasetPulsantiere.Tables("Pulsantiera").AcceptChanges()
                             ' True marks that the current row has already been added. A new row
                             ' starts False again at the next mod 0.
-                            firstTime = True
+                            rowAdded = True
                         End If
                         index += 1
                     Next
                     ' Adds the incomplete last row. When the name count is a multiple of six, the
                     ' last row was added at mod 5 and is not added again.
-                    If firstTime = False Then
+                    If rowAdded = False Then
                         'salva record non completato
                         DatasetPulsantiere.Tables("Pulsantiera").BeginLoadData()
                         DatasetPulsantiere.Tables("Pulsantiera").Rows.Add(pulsantieraRow)

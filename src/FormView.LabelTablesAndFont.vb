@@ -19,7 +19,7 @@ Partial Public Class FormView
         Dim dummyCartellini As Integer = 1     'Mantenuto solo per compatibilità
         ' Start value for the running minimum. Any measured size of 1000 or more leaves it
         ' unchanged.
-        Dim maxFont As Integer = 1000
+        Dim minFont As Integer = 1000
         Dim rowFont As Integer = 0
 
         ' Clear empties every table in the label dataset, including rows left by a fill for a
@@ -28,9 +28,9 @@ Partial Public Class FormView
 
         ' An empty result leaves the label table empty. With the minimum-size option set, it also
         ' leaves the font size as it was.
-        Dim vuotoRowA() As Pulsantiere.PulsantieraRow = CType(DatasetPulsantiere.Pulsantiera.Select("NumCartellini = 6"), Pulsantiere.PulsantieraRow())
-        Dim vuotoRow As Pulsantiere.PulsantieraRow
-        Dim vuotoRowCont As Pulsantiere.PulsantieraRow
+        Dim rowsPulsantiera() As Pulsantiere.PulsantieraRow = CType(DatasetPulsantiere.Pulsantiera.Select("NumCartellini = 6"), Pulsantiere.PulsantieraRow())
+        Dim rowPulsantiera As Pulsantiere.PulsantieraRow
+        Dim rowPulsantieraCont As Pulsantiere.PulsantieraRow
 
         ' The minimum-size pass must finish before the fill loop. It sets one size for all labels
         ' of every six-button panel: the smallest size found for any non-empty label. Example: if
@@ -38,88 +38,88 @@ Partial Public Class FormView
         ' so they don't lower the result.
         If CBAutoMinSizeText.Checked = True Then
             'Calcolo del font minimo
-            For Each vuotoRow In vuotoRowA
+            For Each rowPulsantiera In rowsPulsantiera
                 ' Empty texts are skipped in both passes. They add no label row and don't affect
                 ' the shared size.
-                If vuotoRow.TextCartellinoA.Length > 0 Then
+                If rowPulsantiera.TextCartellinoA.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoA, _
+                                                       rowPulsantiera.TextCartellinoA, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
 
-                If vuotoRow.TextCartellinoB.Length > 0 Then
+                If rowPulsantiera.TextCartellinoB.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoB, _
+                                                       rowPulsantiera.TextCartellinoB, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
 
-                If vuotoRow.TextCartellinoC.Length > 0 Then
+                If rowPulsantiera.TextCartellinoC.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoC, _
+                                                       rowPulsantiera.TextCartellinoC, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
 
-                If vuotoRow.TextCartellinoD.Length > 0 Then
+                If rowPulsantiera.TextCartellinoD.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoD, _
+                                                       rowPulsantiera.TextCartellinoD, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
 
-                If vuotoRow.TextCartellinoE.Length > 0 Then
+                If rowPulsantiera.TextCartellinoE.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoE, _
+                                                       rowPulsantiera.TextCartellinoE, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
 
-                If vuotoRow.TextCartellinoF.Length > 0 Then
+                If rowPulsantiera.TextCartellinoF.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoF, _
+                                                       rowPulsantiera.TextCartellinoF, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
             Next
             ' The shared size replaces the dialog font before the fill loop runs, so the fill pass
             ' below measures every label with this reduced font, not the one the user picked. If
-            ' no label on these panels has text, maxFont stays at 1000 and the font is left as it
+            ' no label on these panels has text, minFont stays at 1000 and the font is left as it
             ' is. The new Font keeps family and style but is built in points, and the integer
             ' size becomes a Single. This line sits outside the Try, so an exception from the Font
             ' constructor reaches the caller instead of the message box.
-            If maxFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
+            If minFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, minFont, fontDialog.Font.Style)
             LoadFontParameters()
         End If
 
@@ -129,17 +129,17 @@ Partial Public Class FormView
             ' are added. EndLoadData turns them back on.
             DatasetCartellini.Cartellino.BeginLoadData()
 
-            For Each vuotoRowCont In vuotoRowA
-                If vuotoRowCont.TextCartellinoA.Length > 0 Then
+            For Each rowPulsantieraCont In rowsPulsantiera
+                If rowPulsantieraCont.TextCartellinoA.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 6
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoA
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoA
                     If CBAutoSizeText.Checked = True Then
                         ' With auto-size on, each label gets its own size. It is measured with the
                         ' current dialog font, which the minimum-size pass may already have
                         ' reduced. It also sets dummyCartellini, passed ByRef, to the label's rows.
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoA, _
+                                                                        rowPulsantieraCont.TextCartellinoA, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -158,7 +158,7 @@ Partial Public Class FormView
                         ' dummyCartellini is overwritten for every label before the module offset
                         ' is applied.
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoA, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoA, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -175,13 +175,13 @@ Partial Public Class FormView
                     DatasetCartellini.Cartellino.Rows.Add(rowCartellino)
                 End If
 
-                If vuotoRowCont.TextCartellinoB.Length > 0 Then
+                If rowPulsantieraCont.TextCartellinoB.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 6
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoB
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoB
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoB, _
+                                                                        rowPulsantieraCont.TextCartellinoB, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -193,7 +193,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoB, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoB, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -207,13 +207,13 @@ Partial Public Class FormView
                     DatasetCartellini.Cartellino.Rows.Add(rowCartellino)
                 End If
 
-                If vuotoRowCont.TextCartellinoC.Length > 0 Then
+                If rowPulsantieraCont.TextCartellinoC.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 6
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoC
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoC
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoC, _
+                                                                        rowPulsantieraCont.TextCartellinoC, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -225,7 +225,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoC, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoC, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -239,13 +239,13 @@ Partial Public Class FormView
                     DatasetCartellini.Cartellino.Rows.Add(rowCartellino)
                 End If
 
-                If vuotoRowCont.TextCartellinoD.Length > 0 Then
+                If rowPulsantieraCont.TextCartellinoD.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 6
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoD
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoD
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoD, _
+                                                                        rowPulsantieraCont.TextCartellinoD, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -257,7 +257,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoD, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoD, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -271,13 +271,13 @@ Partial Public Class FormView
                     DatasetCartellini.Cartellino.Rows.Add(rowCartellino)
                 End If
 
-                If vuotoRowCont.TextCartellinoE.Length > 0 Then
+                If rowPulsantieraCont.TextCartellinoE.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 6
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoE
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoE
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoE, _
+                                                                        rowPulsantieraCont.TextCartellinoE, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -289,7 +289,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoE, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoE, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -303,13 +303,13 @@ Partial Public Class FormView
                     DatasetCartellini.Cartellino.Rows.Add(rowCartellino)
                 End If
 
-                If vuotoRowCont.TextCartellinoF.Length > 0 Then
+                If rowPulsantieraCont.TextCartellinoF.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 6
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoF
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoF
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoF, _
+                                                                        rowPulsantieraCont.TextCartellinoF, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -321,7 +321,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoF, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoF, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -362,76 +362,76 @@ Partial Public Class FormView
 
         Dim rowCartellino As Cartellini.CartellinoRow
         Dim dummyCartellini As Integer = 1     'Mantenuto solo per compatibilità
-        Dim maxFont As Integer = 1000
+        Dim minFont As Integer = 1000
         Dim rowFont As Integer = 0
 
         DatasetCartellini.Clear()
 
         ' Select returns an empty array when no panel has three buttons. Both loops then do
         ' nothing, and the table ends up empty after Clear.
-        Dim vuotoRowA() As Pulsantiere.PulsantieraRow = CType(DatasetPulsantiere.Pulsantiera.Select("NumCartellini = 3"), Pulsantiere.PulsantieraRow())
-        Dim vuotoRow As Pulsantiere.PulsantieraRow
-        Dim vuotoRowCont As Pulsantiere.PulsantieraRow
+        Dim rowsPulsantiera() As Pulsantiere.PulsantieraRow = CType(DatasetPulsantiere.Pulsantiera.Select("NumCartellini = 3"), Pulsantiere.PulsantieraRow())
+        Dim rowPulsantiera As Pulsantiere.PulsantieraRow
+        Dim rowPulsantieraCont As Pulsantiere.PulsantieraRow
 
         ' Minimum size over labels A to C of every three-button panel. It must run before the fill
         ' loop for the same reason as in the six-button fill.
         If CBAutoMinSizeText.Checked = True Then
             'Calcolo del font minimo
-            For Each vuotoRow In vuotoRowA
-                If vuotoRow.TextCartellinoA.Length > 0 Then
+            For Each rowPulsantiera In rowsPulsantiera
+                If rowPulsantiera.TextCartellinoA.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoA, _
+                                                       rowPulsantiera.TextCartellinoA, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
 
-                If vuotoRow.TextCartellinoB.Length > 0 Then
+                If rowPulsantiera.TextCartellinoB.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoB, _
+                                                       rowPulsantiera.TextCartellinoB, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
 
 
-                If vuotoRow.TextCartellinoC.Length > 0 Then
+                If rowPulsantiera.TextCartellinoC.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoC, _
+                                                       rowPulsantiera.TextCartellinoC, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
             Next
             ' As in the six-button fill: the size applies to the dialog font before the fill,
             ' is not applied when every label is empty, and is set outside the Try.
-            If maxFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
+            If minFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, minFont, fontDialog.Font.Style)
             LoadFontParameters()
         End If
 
         Try
             DatasetCartellini.Cartellino.BeginLoadData()
 
-            For Each vuotoRowCont In vuotoRowA
-                If vuotoRowCont.TextCartellinoA.Length > 0 Then
+            For Each rowPulsantieraCont In rowsPulsantiera
+                If rowPulsantieraCont.TextCartellinoA.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 3
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoA
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoA
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoA, _
+                                                                        rowPulsantieraCont.TextCartellinoA, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -443,7 +443,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoA, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoA, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -458,13 +458,13 @@ Partial Public Class FormView
                     DatasetCartellini.Cartellino.Rows.Add(rowCartellino)
                 End If
 
-                If vuotoRowCont.TextCartellinoB.Length > 0 Then
+                If rowPulsantieraCont.TextCartellinoB.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 3
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoB
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoB
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoB, _
+                                                                        rowPulsantieraCont.TextCartellinoB, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -476,7 +476,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoB, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoB, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -489,13 +489,13 @@ Partial Public Class FormView
                     DatasetCartellini.Cartellino.Rows.Add(rowCartellino)
                 End If
 
-                If vuotoRowCont.TextCartellinoC.Length > 0 Then
+                If rowPulsantieraCont.TextCartellinoC.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 3
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoC
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoC
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoC, _
+                                                                        rowPulsantieraCont.TextCartellinoC, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -507,7 +507,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoC, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoC, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -543,34 +543,34 @@ Partial Public Class FormView
 
         Dim rowCartellino As Cartellini.CartellinoRow
         Dim dummyCartellini As Integer = 1     'Mantenuto solo per compatibilità
-        Dim maxFont As Integer = 1000
+        Dim minFont As Integer = 1000
         Dim rowFont As Integer = 0
 
         DatasetCartellini.Clear()
 
         ' As with the other fills, no matching panel leaves an empty table.
-        Dim vuotoRowA() As Pulsantiere.PulsantieraRow = CType(DatasetPulsantiere.Pulsantiera.Select("NumCartellini = 1"), Pulsantiere.PulsantieraRow())
-        Dim vuotoRow As Pulsantiere.PulsantieraRow
-        Dim vuotoRowCont As Pulsantiere.PulsantieraRow
+        Dim rowsPulsantiera() As Pulsantiere.PulsantieraRow = CType(DatasetPulsantiere.Pulsantiera.Select("NumCartellini = 1"), Pulsantiere.PulsantieraRow())
+        Dim rowPulsantiera As Pulsantiere.PulsantieraRow
+        Dim rowPulsantieraCont As Pulsantiere.PulsantieraRow
 
         If CBAutoMinSizeText.Checked = True Then
             'Calcolo del font minimo
-            For Each vuotoRow In vuotoRowA
-                If vuotoRow.TextCartellinoA.Length > 0 Then
+            For Each rowPulsantiera In rowsPulsantiera
+                If rowPulsantiera.TextCartellinoA.Length > 0 Then
                     rowFont = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                       vuotoRow.TextCartellinoA, _
+                                                       rowPulsantiera.TextCartellinoA, _
                                                        fontDialog.Font, _
                                                        MaxAltezzaInTwip, _
                                                        MaxLarghezzaInTwip, _
                                                        MaxAltezzaInTwip2, _
                                                        MaxAltezzaInTwip3, _
                                                        MaxAltezzaInTwip4)
-                    If maxFont > rowFont Then maxFont = rowFont
+                    If minFont > rowFont Then minFont = rowFont
                 End If
             Next
             ' The single-label case follows the same rule. If all texts are empty the size is
             ' kept, and this line is outside the Try.
-            If maxFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, maxFont, fontDialog.Font.Style)
+            If minFont < 1000 Then fontDialog.Font = New Font(fontDialog.Font.FontFamily, minFont, fontDialog.Font.Style)
             LoadFontParameters()
         End If
 
@@ -578,14 +578,14 @@ Partial Public Class FormView
             DatasetCartellini.Cartellino.BeginLoadData()
 
 
-            For Each vuotoRowCont In vuotoRowA
-                If vuotoRowCont.TextCartellinoA.Length > 0 Then
+            For Each rowPulsantieraCont In rowsPulsantiera
+                If rowPulsantieraCont.TextCartellinoA.Length > 0 Then
                     rowCartellino = CType(DatasetCartellini.Cartellino.NewRow, Cartellini.CartellinoRow)
                     rowCartellino.NumCartellini = 1
-                    rowCartellino.TextCartellino = vuotoRowCont.TextCartellinoA
+                    rowCartellino.TextCartellino = rowPulsantieraCont.TextCartellinoA
                     If CBAutoSizeText.Checked = True Then
                         rowCartellino.ChSize = RecuperMaxDimensioneFont(dummyCartellini, _
-                                                                        vuotoRowCont.TextCartellinoA, _
+                                                                        rowPulsantieraCont.TextCartellinoA, _
                                                                         fontDialog.Font, _
                                                                         MaxAltezzaInTwip, _
                                                                         MaxLarghezzaInTwip, _
@@ -597,7 +597,7 @@ Partial Public Class FormView
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
-                        dummyCartellini = RecuperaNumeroEtichetta(vuotoRowCont.TextCartellinoA, _
+                        dummyCartellini = RecuperaNumeroEtichetta(rowPulsantieraCont.TextCartellinoA, _
                                                                   fontDialog.Font, _
                                                                   MaxAltezzaInTwip, _
                                                                   MaxLarghezzaInTwip, _
@@ -688,13 +688,13 @@ Partial Public Class FormView
         tBFontDescr.Text = fontDialog.Font.Name.ToString & " - " & fontDialog.Font.Size.ToString
 
         ' Every panel row gets the font, not only the rows of the button count being filled.
-        For Each vuotoRow As Pulsantiere.PulsantieraRow In DatasetPulsantiere.Pulsantiera.Rows
+        For Each rowPulsantiera As Pulsantiere.PulsantieraRow In DatasetPulsantiere.Pulsantiera.Rows
             ' Font.ToString and Color.ToString produce a different text format from the Name
             ' strings stored in the label rows. Font.ToString gives "[Font: Name=..., Size=...,
             ' ...]" and Color.ToString gives "Color [Red]". Code that reads FontType or FontColor
             ' must expect this format.
-            vuotoRow.FontType = fontDialog.Font.ToString
-            vuotoRow.FontColor = fontDialog.Color.ToString
+            rowPulsantiera.FontType = fontDialog.Font.ToString
+            rowPulsantiera.FontColor = fontDialog.Color.ToString
         Next
 
         ' The font and colour edits are accepted at once, so these rows don't show as modified to

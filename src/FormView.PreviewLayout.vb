@@ -281,7 +281,7 @@ Partial Public Class FormView
     End Sub
 
     Private Sub FillDatasetQuadra(ByVal MaxAltezzaInTwip1Cartellino As Integer, ByVal MaxLarghezzaInTwip As Integer, ByVal MaxAltezzaInTwip2Cartellini As Integer, ByVal MaxAltezzaInTwip4Cartellini As Integer)
-        Dim MaxDimensioneFont As Integer = 1
+        Dim NumeroEtichette As Integer = 1
         ' 1000 is only a starting point for the running minimum. If no Quadra row holds any label
         ' text, it survives and the dialog font is left as it is.
         Dim MinDimensioneFont As Integer = 1000
@@ -307,25 +307,25 @@ Partial Public Class FormView
 
 
                 If rptPrw.TextCartellinoA.Length > 0 Then
-                    Dimensione = RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoA, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                    Dimensione = RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoA, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     If MinDimensioneFont > Dimensione Then
                         MinDimensioneFont = Dimensione
                     End If
                 End If
                 If rptPrw.TextCartellinoB.Length > 0 Then
-                    Dimensione = RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoB, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                    Dimensione = RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoB, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     If MinDimensioneFont > Dimensione Then
                         MinDimensioneFont = Dimensione
                     End If
                 End If
                 If rptPrw.TextCartellinoC.Length > 0 Then
-                    Dimensione = RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoC, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                    Dimensione = RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoC, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     If MinDimensioneFont > Dimensione Then
                         MinDimensioneFont = Dimensione
                     End If
                 End If
                 If rptPrw.TextCartellinoD.Length > 0 Then
-                    Dimensione = RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoD, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                    Dimensione = RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoD, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     If MinDimensioneFont > Dimensione Then
                         MinDimensioneFont = Dimensione
                     End If
@@ -369,7 +369,7 @@ Partial Public Class FormView
                     If CBAutoSizeText.Checked = True Then
                         ' Fitting starts from fontDialog.Font, which the auto-minimum pass above
                         ' may already have replaced.
-                        pRow.ChSizeA = RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoA, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                        pRow.ChSizeA = RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoA, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     Else
                         pRow.ChSizeA = fontDialog.Font.Size
                     End If
@@ -377,7 +377,7 @@ Partial Public Class FormView
                 If rptPrw.TextCartellinoB.Length > 0 Then
                     pRow.TextCartellinoB = rptPrw.TextCartellinoB
                     If CBAutoSizeText.Checked = True Then
-                        pRow.ChSizeB = RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoB, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                        pRow.ChSizeB = RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoB, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     Else
                         pRow.ChSizeB = fontDialog.Font.Size
                     End If
@@ -387,7 +387,7 @@ Partial Public Class FormView
                     If CBAutoSizeText.Checked = True Then
                         ' Labels C and D are set one point above the fitted size, while A and B
                         ' get exactly the fitted size.
-                        pRow.ChSizeC = 1 + RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoC, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                        pRow.ChSizeC = 1 + RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoC, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     Else
                         pRow.ChSizeC = fontDialog.Font.Size
                     End If
@@ -395,7 +395,7 @@ Partial Public Class FormView
                 If rptPrw.TextCartellinoD.Length > 0 Then
                     pRow.TextCartellinoD = rptPrw.TextCartellinoD
                     If CBAutoSizeText.Checked = True Then
-                        pRow.ChSizeD = 1 + RecuperMaxDimensioneFont(MaxDimensioneFont, rptPrw.TextCartellinoD, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
+                        pRow.ChSizeD = 1 + RecuperMaxDimensioneFont(NumeroEtichette, rptPrw.TextCartellinoD, fontDialog.Font, MaxAltezzaInTwip, MaxLarghezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip, MaxAltezzaInTwip)
                     Else
                         pRow.ChSizeD = fontDialog.Font.Size
                     End If

@@ -57,7 +57,7 @@ Partial Public Class FormView
         Dim rptPreCartellini3Pulsanti_Dymo12 As New REportCartellini3Pulsanti_Dymo12
 
         Dim rptPreCartellinoSingolo As New ReportCartellinoSingolo
-        Dim rptPrecartellinoMetaldxSx As New ReportCartellinoSingolo_Vandalcom
+        Dim rptPreCartellinoSingolo_Vandalcom As New ReportCartellinoSingolo_Vandalcom
 
 
         Dim rptpre_pulsantiere As New ReportPulsantiere
@@ -543,11 +543,11 @@ Partial Public Class FormView
                 CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino3").Height - bottomMargin
                 CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino4").Height - bottomMargin
             ElseIf cbModules.SelectedIndex = 4 Then
-                CartellinoHeightWithoutMargins = rptPrecartellinoMetaldxSx.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptPrecartellinoMetaldxSx.Section3.ReportObjects("FieldCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptPrecartellinoMetaldxSx.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptPrecartellinoMetaldxSx.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptPrecartellinoMetaldxSx.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
+                CartellinoWidthWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Width - leftMargin
+                CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
+                CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
+                CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
             End If
 
             ' The single-module fill receives the margin-reduced sizes of whichever layout the
@@ -617,10 +617,10 @@ Partial Public Class FormView
                 ' Index 4 binds and adjusts its own report, so its Section3 names are the plain
                 ' FieldCartellino names rather than the Metal ones.
                 Case 4
-                    rptPrecartellinoMetaldxSx.SetDataSource(DatasetCartellini.Tables("Cartellino"))
-                    For cartellino = 0 To rptPrecartellinoMetaldxSx.Section3.ReportObjects.Count - 1
-                        If rptPrecartellinoMetaldxSx.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
-                            myCartellino = CType(rptPrecartellinoMetaldxSx.Section3.ReportObjects(cartellino), FieldObject)
+                    rptPreCartellinoSingolo_Vandalcom.SetDataSource(DatasetCartellini.Tables("Cartellino"))
+                    For cartellino = 0 To rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects.Count - 1
+                        If rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
+                            myCartellino = CType(rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects(cartellino), FieldObject)
                             If myCartellino.Name = "FieldCartellino" Or myCartellino.Name = "FieldCartellino2" Or myCartellino.Name = "FieldCartellino3" Or myCartellino.Name = "FieldCartellino4" Then
                                 myHeight = myCartellino.Height - bottomMargin
                                 myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
@@ -644,7 +644,7 @@ Partial Public Class FormView
                             End If
                         End If
                     Next
-                    rptPreview.CrystalReportViewer.ReportSource = rptPrecartellinoMetaldxSx
+                    rptPreview.CrystalReportViewer.ReportSource = rptPreCartellinoSingolo_Vandalcom
             End Select
 
         ElseIf RBCartaQuadra.Checked Then
