@@ -29,7 +29,7 @@ Partial Public Class FormView
     Private Sub setMargins(ByRef TotVerticalMarginInTwips As Integer, ByRef TotVerticalAdjustInTwips As Integer, ByRef TotHorizontalMarginInTwips As Integer)
 
         Select Case cbModules.SelectedIndex
-            Case 0 ' A4
+            Case ModuleTypes.TypeQuadra ' A4
                 TotVerticalAdjustInTwips = 0
                 If RBCartaLibera.Checked = True Then
                     TotVerticalMarginInTwips = 120
@@ -39,7 +39,7 @@ Partial Public Class FormView
                     TotHorizontalMarginInTwips = 120
                 End If
 
-            Case 1 ' A4 1/2
+            Case ModuleTypes.TypeiKall ' A4 1/2
                 TotVerticalAdjustInTwips = 0
                 If RBCartaLibera.Checked = True Then
                     TotVerticalMarginInTwips = 120
@@ -58,7 +58,7 @@ Partial Public Class FormView
                     TotHorizontalMarginInTwips = 120
                 End If
 
-            Case 2 ' A4 1/4
+            Case ModuleTypes.TypeiKallMetal ' A4 1/4
                 TotVerticalAdjustInTwips = 0
                 If RBCartaLibera.Checked = True Then
                     TotVerticalMarginInTwips = 60
@@ -80,7 +80,7 @@ Partial Public Class FormView
                     TotHorizontalMarginInTwips = 90
                 End If
 
-            Case 3 ' A4 1/8
+            Case ModuleTypes.Type316Analog ' A4 1/8
 
                 TotVerticalAdjustInTwips = 0
                 If RBCartaLibera.Checked = True Then
@@ -101,7 +101,7 @@ Partial Public Class FormView
                     TotHorizontalMarginInTwips = 90
                 End If
 
-            Case 4 ' A4 1/12
+            Case ModuleTypes.TypeVandalcom ' A4 1/12
                 TotVerticalAdjustInTwips = 0
                 If RBCartaLibera.Checked = True Then
                     TotVerticalMarginInTwips = 60

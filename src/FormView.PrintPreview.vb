@@ -85,7 +85,7 @@ Partial Public Class FormView
             stampaLibera(rptpre_pulsantiere, rptPreview, myCartellino, objALIGN, myHeight, myLeft, myTop, myWidth, bottomMargin, topMargin, leftMargin)
 
         ElseIf RBCarta6Pulsanti.Checked Then
-            If cbModules.SelectedIndex = 1 Then
+            If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
                 ' These sizes feed the dataset fill and must be taken from the report's field
                 ' before it is adjusted, minus the same margins the loop below removes. Example: a
                 ' field 500 high with bottomMargin 60 passes 440. Only the first field's width is
@@ -95,7 +95,7 @@ Partial Public Class FormView
                 CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
                 CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
                 CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
-            ElseIf cbModules.SelectedIndex = 2 Then
+            ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
                 ' Index 2 reads its sizes from the MetalDx section only. The MetalSx fields
                 ' adjusted further down are assumed to share these dimensions.
                 CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino").Height - bottomMargin
@@ -103,13 +103,13 @@ Partial Public Class FormView
                 CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino2").Height - bottomMargin
                 CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino3").Height - bottomMargin
                 CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino4").Height - bottomMargin
-            ElseIf cbModules.SelectedIndex = 3 Then
+            ElseIf cbModules.SelectedIndex = ModuleTypes.Type316Analog Then
                 CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
                 CartellinoWidthWithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino").Width - leftMargin
                 CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
                 CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
                 CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
-            ElseIf cbModules.SelectedIndex = 4 Then
+            ElseIf cbModules.SelectedIndex = ModuleTypes.TypeVandalcom Then
                 CartellinoHeightWithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
                 CartellinoWidthWithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino").Width - leftMargin
                 CartellinoHeight2WithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
@@ -123,11 +123,11 @@ Partial Public Class FormView
             FillDatasetCartellini6Pulsanti(CartellinoHeightWithoutMargins, CartellinoWidthWithoutMargins, CartellinoHeight2WithoutMargins, CartellinoHeight3WithoutMargins, CartellinoHeight4WithoutMargins, CType(cbModules.SelectedIndex, ModuleTypes))
 
             Select Case cbModules.SelectedIndex
-                Case 1, 2
+                Case ModuleTypes.TypeiKall, ModuleTypes.TypeiKallMetal
                     ' Indexes 1 and 2 share one report class. The index decides which section's
                     ' fields are moved, not which report is shown.
                     rptpreCartellini6Pulsanti.SetDataSource(DatasetCartellini.Tables("Cartellino"))
-                    If cbModules.SelectedIndex = 1 Then
+                    If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
                         ' Only FieldObjects with one of the four listed names are changed. Any
                         ' other object in the section keeps its designed position, size and font.
                         For cartellino = 0 To rptpreCartellini6Pulsanti.Section3.ReportObjects.Count - 1
@@ -178,7 +178,7 @@ Partial Public Class FormView
                                 End If
                             End If
                         Next
-                    ElseIf cbModules.SelectedIndex = 2 Then
+                    ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
                         ' Index 2 adjusts two sections, MetalDx and then MetalSx, with the same
                         ' margins and alignment. Both sit in the one report that becomes the
                         ' source below.
@@ -241,7 +241,7 @@ Partial Public Class FormView
 
                 ' The 316Analog layout has its own report, with a single Section3 holding the four
                 ' label fields.
-                Case 3
+                Case ModuleTypes.Type316Analog
                     ' The data source is set before the fields are moved, as in every branch; the
                     ' layout changes come after the binding.
                     rptpreCartellini6Pulsanti_316Analog.SetDataSource(DatasetCartellini.Tables("Cartellino"))
@@ -274,7 +274,7 @@ Partial Public Class FormView
                     rptPreview.CrystalReportViewer.ReportSource = rptpreCartellini6Pulsanti_316Analog
 
                 ' The Vandalcom 6-button layout also has its own report and a single Section3.
-                Case 4
+                Case ModuleTypes.TypeVandalcom
                     rptPreCartellini6Pulsanti_Vandalcom.SetDataSource(DatasetCartellini.Tables("Cartellino"))
                     For cartellino = 0 To rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects.Count - 1
                         If rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
@@ -384,13 +384,13 @@ Partial Public Class FormView
         ElseIf RBCarta3Pulsanti.Checked Then
             ' Three-button cards handle only indexes 1 and 2. Both use the same report instance,
             ' and only the section differs: Section3 or MetalSection3.
-            If cbModules.SelectedIndex = 1 Then
+            If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
                 CartellinoHeightWithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
                 CartellinoWidthWithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino").Width - leftMargin
                 CartellinoHeight2WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
                 CartellinoHeight3WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
                 CartellinoHeight4WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
-            ElseIf cbModules.SelectedIndex = 2 Then
+            ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
                 CartellinoHeightWithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino").Height - bottomMargin
                 CartellinoWidthWithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino").Width - leftMargin
                 CartellinoHeight2WithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino2").Height - bottomMargin
@@ -404,7 +404,7 @@ Partial Public Class FormView
             ' One SetDataSource covers both 3-button variants, since they share the report.
             rptPreCartellini3Pulsanti.SetDataSource(DatasetCartellini.Tables("Cartellino"))
 
-            If cbModules.SelectedIndex = 1 Then
+            If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
                 For cartellino = 0 To rptPreCartellini3Pulsanti.Section3.ReportObjects.Count - 1
                     If rptPreCartellini3Pulsanti.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                         myCartellino = CType(rptPreCartellini3Pulsanti.Section3.ReportObjects(cartellino), FieldObject)
@@ -431,7 +431,7 @@ Partial Public Class FormView
                         End If
                     End If
                 Next
-            ElseIf cbModules.SelectedIndex = 2 Then
+            ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
                 For cartellino = 0 To rptPreCartellini3Pulsanti.MetalSection3.ReportObjects.Count - 1
                     If rptPreCartellini3Pulsanti.MetalSection3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                         myCartellino = CType(rptPreCartellini3Pulsanti.MetalSection3.ReportObjects(cartellino), FieldObject)
@@ -530,19 +530,19 @@ Partial Public Class FormView
         ElseIf RBCartaModuloSingolo.Checked Then
             ' The single module has three layouts. Indexes 1 and 2 use ReportCartellinoSingolo
             ' with different sections, and index 4 uses the separate Vandalcom report.
-            If cbModules.SelectedIndex = 1 Then
+            If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
                 CartellinoHeightWithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
                 CartellinoWidthWithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino").Width - leftMargin
                 CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
                 CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
                 CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
-            ElseIf cbModules.SelectedIndex = 2 Then
+            ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
                 CartellinoHeightWithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino").Height - bottomMargin
                 CartellinoWidthWithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino").Width - leftMargin
                 CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino2").Height - bottomMargin
                 CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino3").Height - bottomMargin
                 CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino4").Height - bottomMargin
-            ElseIf cbModules.SelectedIndex = 4 Then
+            ElseIf cbModules.SelectedIndex = ModuleTypes.TypeVandalcom Then
                 CartellinoHeightWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
                 CartellinoWidthWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Width - leftMargin
                 CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
@@ -555,9 +555,9 @@ Partial Public Class FormView
             FillDatasetCartellinoSingolo(CartellinoHeightWithoutMargins, CartellinoWidthWithoutMargins, CartellinoHeight2WithoutMargins, CartellinoHeight3WithoutMargins, CartellinoHeight4WithoutMargins, CType(cbModules.SelectedIndex, ModuleTypes))
 
             Select Case cbModules.SelectedIndex
-                Case 1, 2
+                Case ModuleTypes.TypeiKall, ModuleTypes.TypeiKallMetal
                     rptPreCartellinoSingolo.SetDataSource(DatasetCartellini.Tables("Cartellino"))
-                    If cbModules.SelectedIndex = 1 Then
+                    If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
                         For cartellino = 0 To rptPreCartellinoSingolo.Section3.ReportObjects.Count - 1
                             If rptPreCartellinoSingolo.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                                 myCartellino = CType(rptPreCartellinoSingolo.Section3.ReportObjects(cartellino), FieldObject)
@@ -584,7 +584,7 @@ Partial Public Class FormView
                                 End If
                             End If
                         Next
-                    ElseIf cbModules.SelectedIndex = 2 Then
+                    ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
                         For cartellino = 0 To rptPreCartellinoSingolo.MetalSection3.ReportObjects.Count - 1
                             If rptPreCartellinoSingolo.MetalSection3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                                 myCartellino = CType(rptPreCartellinoSingolo.MetalSection3.ReportObjects(cartellino), FieldObject)
@@ -616,7 +616,7 @@ Partial Public Class FormView
 
                 ' Index 4 binds and adjusts its own report, so its Section3 names are the plain
                 ' FieldCartellino names rather than the Metal ones.
-                Case 4
+                Case ModuleTypes.TypeVandalcom
                     rptPreCartellinoSingolo_Vandalcom.SetDataSource(DatasetCartellini.Tables("Cartellino"))
                     For cartellino = 0 To rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects.Count - 1
                         If rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then

@@ -41,7 +41,7 @@ Partial Public Class FormView
 
         RBCarta6Pulsanti.Checked = True
         ' Index 1 makes "iKall" the starting module type.
-        cbModules.SelectedIndex = 1
+        cbModules.SelectedIndex = ModuleTypes.TypeiKall
 
     End Sub
 
