@@ -27,7 +27,6 @@ Partial Public Class FormView
         Dim AltezzaMaxLabel2 As Integer
         Dim AltezzaMaxLabel3 As Integer
         Dim AltezzaMaxLabel4 As Integer
-        Dim NotOverFlow As Boolean
 
         'Porto le variabili da Twip a Pixel
         AltezzaMax = CInt(MaxAltezzaInTwip / 15)
@@ -69,7 +68,6 @@ Partial Public Class FormView
 
         'ok ora eccomi nel pieno del loop
         Do
-            NotOverFlow = False
             Label1.Font = New Font(MioFont.FontFamily, DimensioneTesto, MioFont.Style)
             Label2.Font = New System.Drawing.Font(MioFont.FontFamily, DimensioneSpazio, MioFont.Style) 'per sicurezza faccio anche il confronto sulla larghezza andando avanti anche con questa
             Label1.Refresh() 'Refresh the label
@@ -89,13 +87,11 @@ Partial Public Class FormView
                 Label2.Font = New Font(MioFont.FontFamily, DimensioneSpazio - 1, MioFont.Style)
                 Exit Do
             Else
-                If NotOverFlow = False Then
-                    MaxFontWOver = DimensioneTesto
-                    DimensioneTesto += 1
-                    ' The spacer follows at half the size, rounded down by integer division: size
-                    ' 9 gives a spacer of 4.
-                    DimensioneSpazio = DimensioneTesto \ 2
-                End If
+                MaxFontWOver = DimensioneTesto
+                DimensioneTesto += 1
+                ' The spacer follows at half the size, rounded down by integer division: size
+                ' 9 gives a spacer of 4.
+                DimensioneSpazio = DimensioneTesto \ 2
             End If
         Loop While DimensioneTesto < 300
 

@@ -107,10 +107,8 @@ Partial Public Class FormView
         Dim endIndex As Integer
         Dim fontColor As String
         Dim pulsantieraParameter As String
-        Dim startOK As Boolean = False
         Dim index As Integer = 0
 
-        startOK = True
         Me.ClearAll()
 
         Try
@@ -143,7 +141,7 @@ Partial Public Class FormView
                 endIndex = (pulsantieraParameter.IndexOf("]", startIndex))
                 fontColor = pulsantieraParameter.Substring(startIndex, (endIndex - startIndex))
 
-                Me.fontDialog.Font = New System.Drawing.Font(fontType, Convert.ToSingle(size.ToString, Globalization.CultureInfo.InvariantCulture))
+                Me.fontDialog.Font = New System.Drawing.Font(fontType, Convert.ToSingle(size, Globalization.CultureInfo.InvariantCulture))
                 Me.fontDialog.Color = Color.FromName(fontColor)
                 Me.LoadFontParameters()
             End If

@@ -150,8 +150,8 @@ Partial Public Class FormView
                         ' the row keeps whatever default its columns have. Color.Name gives a
                         ' known colour's name such as "Red", or the ARGB value in hex for a custom
                         ' colour. Style.ToString lists the flags, for example "Bold, Italic".
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         ' A ChSize of 0 marks a label with no computed size. In this branch
@@ -188,8 +188,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -220,8 +220,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -252,8 +252,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -284,8 +284,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -316,8 +316,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -438,8 +438,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -471,8 +471,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -502,8 +502,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -592,8 +592,8 @@ Partial Public Class FormView
                                                                         MaxAltezzaInTwip2, _
                                                                         MaxAltezzaInTwip3, _
                                                                         MaxAltezzaInTwip4)
-                        rowCartellino.Color = fontDialog.Color.Name.ToString
-                        rowCartellino.Font = fontDialog.Font.Name.ToString
+                        rowCartellino.Color = fontDialog.Color.Name
+                        rowCartellino.Font = fontDialog.Font.Name
                         rowCartellino.Style = fontDialog.Font.Style.ToString
                     Else
                         rowCartellino.ChSize = 0
@@ -685,7 +685,7 @@ Partial Public Class FormView
 
         ' Size.ToString follows the current culture. An 8.25-point Arial font shows as "Arial -
         ' 8.25", or "Arial - 8,25" under a comma-decimal culture.
-        tBFontDescr.Text = fontDialog.Font.Name.ToString & " - " & fontDialog.Font.Size.ToString
+        tBFontDescr.Text = fontDialog.Font.Name & " - " & fontDialog.Font.Size.ToString
 
         ' Every panel row gets the font, not only the rows of the button count being filled.
         For Each rowPulsantiera As Pulsantiere.PulsantieraRow In DatasetPulsantiere.Pulsantiera.Rows

@@ -13,7 +13,6 @@ Partial Public Class FormView
 
     Private Sub btnSaveInsertQuadra4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveInsertQuadra4.Click
         Dim nodeNome As TreeNode
-        Dim nodeCartellino As TreeNode
         Dim rowCurrent As Pulsantiere.PulsantieraRow
 
         If treeViewPulsantiere.SelectedNode Is Nothing Then
@@ -51,10 +50,10 @@ Partial Public Class FormView
             End Try
 
             ' Tree node text is one line, so each CR LF becomes two spaces.
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoA.Replace(vbCrLf, "  "))
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoB.Replace(vbCrLf, "  "))
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoC.Replace(vbCrLf, "  "))
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoD.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoA.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoB.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoC.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoD.Replace(vbCrLf, "  "))
 
             treeViewPulsantiere.CollapseAll()
             nodeNome.ExpandAll()
@@ -87,10 +86,10 @@ Partial Public Class FormView
             ' Old label nodes are removed first, or re-adding would duplicate them.
             nodeNome.Nodes.Clear()
             nodeNome.ImageIndex = 12
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoA.Replace(vbCrLf, "  "))
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoB.Replace(vbCrLf, "  "))
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoC.Replace(vbCrLf, "  "))
-            nodeCartellino = nodeNome.Nodes.Add(rowCurrent.TextCartellinoD.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoA.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoB.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoC.Replace(vbCrLf, "  "))
+            nodeNome.Nodes.Add(rowCurrent.TextCartellinoD.Replace(vbCrLf, "  "))
             treeViewPulsantiere.CollapseAll()
             nodeNome.ExpandAll()
         End If

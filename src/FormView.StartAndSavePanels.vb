@@ -163,7 +163,6 @@ Partial Public Class FormView
         'La pulsantiera e i cartellini sono parte della stessa tabella PULSANTIERA
         'Carico la pulsantiera
         Dim nodoPulsantiera As TreeNode
-        Dim nodoCartellini As TreeNode
         ' Whether a tree node is selected is the only thing that decides between inserting and
         ' overwriting. An overwrite uses the selected node's Index as the row position, so the
         ' top-level nodes must keep the same order as the rows of Pulsantiera, one node per row. A
@@ -213,12 +212,12 @@ Partial Public Class FormView
             ' Tree captions are single-line, so each line break in a label becomes two spaces:
             ' "Rossi" CRLF "Mario" shows as "Rossi  Mario". The row keeps the line break for
             ' printing.
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoD.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoE.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoF.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoD.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoE.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoF.Replace(ControlChars.CrLf, "  "))
 
             ' Collapsing everything before expanding leaves only the panel just saved open.
             treeViewPulsantiere.CollapseAll()
@@ -263,12 +262,12 @@ Partial Public Class FormView
             ' the three-button page over a six-button panel turns it into a three-button panel
             ' with icon 1.
             nodoPulsantiera.ImageIndex = 0
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoD.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoE.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoF.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoD.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoE.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoF.Replace(ControlChars.CrLf, "  "))
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
         End If
@@ -291,7 +290,6 @@ Partial Public Class FormView
         'Carico la pulsantiere
         'Carico la pulsantiera
         Dim nodoPulsantiera As TreeNode
-        Dim nodoCartellini As TreeNode
         ' Same insert-or-overwrite rule as the six-button handler: no selection adds a new row, a
         ' selection overwrites the row at the node's position.
         If treeViewPulsantiere.SelectedNode Is Nothing Then
@@ -330,9 +328,9 @@ Partial Public Class FormView
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
                 Exit Sub
             End Try
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
 
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
@@ -363,9 +361,9 @@ Partial Public Class FormView
             'piluccio lo storico esistente e ricarico
             nodoPulsantiera.Nodes.Clear()
             nodoPulsantiera.ImageIndex = 1
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoC.Replace(ControlChars.CrLf, "  "))
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
         End If
@@ -385,7 +383,6 @@ Partial Public Class FormView
         'Carico la pulsantiere
         'Carico la pulsantiera
         Dim nodoPulsantiera As TreeNode
-        Dim nodoCartellini As TreeNode
         ' Same insert-or-overwrite rule; only label A is kept and B to F are emptied.
         If treeViewPulsantiere.SelectedNode Is Nothing Then
             Dim rowPulsantiera As Pulsantiere.PulsantieraRow
@@ -417,7 +414,7 @@ Partial Public Class FormView
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
                 Exit Sub
             End Try
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
 
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
@@ -449,7 +446,7 @@ Partial Public Class FormView
             nodoPulsantiera.Nodes.Clear()
             'assegno immagine iKall
             nodoPulsantiera.ImageIndex = 2
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
 
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
@@ -470,7 +467,6 @@ Partial Public Class FormView
         'Carico la pulsantiere
         'Carico la pulsantiera
         Dim nodoPulsantiera As TreeNode
-        Dim nodoCartellini As TreeNode
         ' Quadra panels follow the same insert-or-overwrite rule but are marked with type "Quadra"
         ' and their own icon.
         If treeViewPulsantiere.SelectedNode Is Nothing Then
@@ -503,7 +499,7 @@ Partial Public Class FormView
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
                 Exit Sub
             End Try
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
 
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
@@ -535,7 +531,7 @@ Partial Public Class FormView
             nodoPulsantiera.Nodes.Clear()
             'assegno immagine Quadra
             nodoPulsantiera.ImageIndex = 14
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
 
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
@@ -556,7 +552,6 @@ Partial Public Class FormView
         'Carico la pulsantiere
         'Carico la pulsantiera
         Dim nodoPulsantiera As TreeNode
-        Dim nodoCartellini As TreeNode
         ' Same rule for the two-label Quadra panel; labels C to F are emptied.
         If treeViewPulsantiere.SelectedNode Is Nothing Then
             Dim rowPulsantiera As Pulsantiere.PulsantieraRow
@@ -588,8 +583,8 @@ Partial Public Class FormView
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
                 Exit Sub
             End Try
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
 
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
@@ -621,8 +616,8 @@ Partial Public Class FormView
             nodoPulsantiera.Nodes.Clear()
             'assegno immagine Quadra
             nodoPulsantiera.ImageIndex = 13
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
-            nodoCartellini = nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoA.Replace(ControlChars.CrLf, "  "))
+            nodoPulsantiera.Nodes.Add(rowPulsantiera.TextCartellinoB.Replace(ControlChars.CrLf, "  "))
             treeViewPulsantiere.CollapseAll()
             nodoPulsantiera.ExpandAll()
         End If
