@@ -1,7 +1,7 @@
 Imports System.Globalization
 Imports System.Resources
 
-''' <summary>J17 and J18: the interface languages and the About box.</summary>
+''' <summary>The interface languages and the About box.</summary>
 Public Class LanguageTests
     Implements IDisposable
 
@@ -16,7 +16,7 @@ Public Class LanguageTests
     End Function
 
     <Fact>
-    Public Sub J17_EachLanguageItemReloadsTheTextsAndIsCheckedAlone()
+    Public Sub EachLanguageItemReloadsTheTextsAndIsCheckedAlone()
         Dim expected As New Dictionary(Of MenuItem, String()) From {
             {form.MenuItemLangIT, {"Lingua", "Nuovo file"}}, {form.MenuItemLangFR, {"Langue", "Nouveau fichier"}},
             {form.MenuItemLangDE, {"Sprache", "Neue Datei"}}, {form.MenuItemLangNL, {"Taal", "Nieuw bestand"}},
@@ -36,7 +36,7 @@ Public Class LanguageTests
     End Sub
 
     <Fact>
-    Public Sub J18_AboutShowsTheWarningsOfTheChosenLanguage()
+    Public Sub AboutShowsTheWarningsOfTheChosenLanguage()
         form.MenuItemLangDE.PerformClick()
         Dim warnings() As String = Nothing
         WithModal(Sub() form.MenuItemAbout.PerformClick(),

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>The main-window jobs J1 to J14, each through FormView as Sub Main joins it.</summary>
+''' <summary>The main-window jobs, each through FormView as Sub Main joins it.</summary>
 Public Class MainWindowTests
     Implements IDisposable
 
@@ -40,7 +40,7 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
-    Public Sub J1_StartShowsTheMainWindowInTheOsLanguage()
+    Public Sub StartShowsTheMainWindowInTheOsLanguage()
         Assert.Equal("Art1235", form.Text)
         Assert.Equal("iKall", form.cbModules.Text)
         Assert.True(form.RBCarta6Pulsanti.Checked)
@@ -51,7 +51,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J2_NewFileEmptiesTreeAndPanelsAndEnablesEditing()
+    Public Sub NewFileEmptiesTreeAndPanelsAndEnablesEditing()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         form.Text = "Art1235 - old.xml"
@@ -64,7 +64,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J3_InsertAddsARowAndANodePerLabel()
+    Public Sub InsertAddsARowAndANodePerLabel()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi" & vbCrLf & "Mario", "Bianchi", "", "", "", "Verdi")
         Dim row As Pulsantiere.PulsantieraRow = form.DatasetPulsantiere.Pulsantiera(0)
@@ -82,7 +82,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J4_NewPanelClearsTheBoxesAndTheSelection()
+    Public Sub NewPanelClearsTheBoxesAndTheSelection()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         form.btnFirst.PerformClick()
@@ -95,7 +95,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J5_ModifyOverwritesTheSelectedPanel()
+    Public Sub ModifyOverwritesTheSelectedPanel()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         AddPanel6("Neri")
@@ -112,7 +112,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J5_TheTreeTakesNoLabelNodeAsSelectionSoSavingAddsAPanel()
+    Public Sub TheTreeTakesNoLabelNodeAsSelectionSoSavingAddsAPanel()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi", "Bianchi")
         AddPanel6("Neri")
@@ -128,7 +128,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J6_DeleteAsksAndOkRemovesThePanelAndRenumbers()
+    Public Sub DeleteAsksAndOkRemovesThePanelAndRenumbers()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         AddPanel6("Neri")
@@ -141,7 +141,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J6_CancelKeepsThePanel()
+    Public Sub CancelKeepsThePanel()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         form.btnFirst.PerformClick()
@@ -150,7 +150,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J7_NavigationLoadsEachPanelReadOnly()
+    Public Sub NavigationLoadsEachPanelReadOnly()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         form.tabControl.SelectedIndex = 1
@@ -181,7 +181,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J8_FontAndColourGoToEveryBoxAndPanel()
+    Public Sub FontAndColourGoToEveryBoxAndPanel()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         form.fontDialog.Font = New Font(FontFamily.GenericSerif, 20.0!)
@@ -197,7 +197,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J9_AlignmentButtonsAlignEveryLabelBox()
+    Public Sub AlignmentButtonsAlignEveryLabelBox()
         form.RBtnLeftAlign.PerformClick()
         Assert.Equal(HorizontalAlignment.Left, form.TBCartellinoA6.TextAlign)
         Assert.Equal(HorizontalAlignment.Left, form.TBQuadra4D.TextAlign)
@@ -208,7 +208,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J10_QuadraModuleAllowsOnlyItsSheetAndTabs()
+    Public Sub QuadraModuleAllowsOnlyItsSheetAndTabs()
         form.cbModules.SelectedIndex = 0
         Assert.True(form.RBCartaQuadra.Checked)
         Assert.True(form.TabQuadra.Visible)
@@ -218,7 +218,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J11_FreePaperTurnsAutosizeOffAndTheBoxesExcludeEachOther()
+    Public Sub FreePaperTurnsAutosizeOffAndTheBoxesExcludeEachOther()
         form.CBAutoSizeText.Checked = True
         form.CBAutoMinSizeText.Checked = True
         Assert.False(form.CBAutoSizeText.Checked)
@@ -234,7 +234,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J12_SaveOffersTheModuleNameAndWritesTheXml()
+    Public Sub SaveOffersTheModuleNameAndWritesTheXml()
         form.BtnNewFile.PerformClick()
         AddPanel6("Rossi")
         Dim offered As String = Nothing
@@ -250,7 +250,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J13_OpenRestoresPanelsFontAndColourWithNoErrorBox()
+    Public Sub OpenRestoresPanelsFontAndColourWithNoErrorBox()
         form.BtnNewFile.PerformClick()
         form.fontDialog.Color = Color.Blue
         CallForm(form, "LoadFontParameters")
@@ -274,7 +274,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J13_AFractionalFontSizeOpensWithNoErrorBox()
+    Public Sub AFractionalFontSizeOpensWithNoErrorBox()
         Dim file As String = WriteFile("windows.xml", "<Pulsantiere><Pulsantiera><FontType>[Font: Name=Arial, Size=14.25, Units=3, GdiCharSet=0, GdiVerticalFont=False]</FontType>" &
                                        "<FontColor>Color [Red]</FontColor><TextPulsantiera>1</TextPulsantiera><TextCartellinoA>Rossi</TextCartellinoA><NumCartellini>1</NumCartellini>" &
                                        "<TipoPulsantiera>iKall</TipoPulsantiera></Pulsantiera></Pulsantiere>")
@@ -294,14 +294,14 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J13_AFileWithNeitherPanelsNorNamesIsRefused()
+    Public Sub AFileWithNeitherPanelsNorNamesIsRefused()
         Dim file As String = WriteFile("other.xml", "<Other><Thing>1</Thing></Other>")
         Assert.Equal("The file holds neither button panels nor contact names.", ModalShownBy(Sub() ConfirmFile(form.openFileDialog, file)))
         Assert.Equal(0, form.treeViewPulsantiere.Nodes.Count)
     End Sub
 
     <Fact>
-    Public Sub J14_ContactListFillsSixLabelPanelsInOrder()
+    Public Sub ContactListFillsSixLabelPanelsInOrder()
         Dim names As String = String.Concat(Enumerable.Range(1, 8).Select(Function(i) "<Name><Utente>Name " & i & "</Utente></Name>"))
         Dim file As String = WriteFile("contacts.xml", "<DSTypedNames>" & names & "</DSTypedNames>")
         Assert.Null(ModalShownBy(Sub() ConfirmFile(form.openFileDialog, file)))

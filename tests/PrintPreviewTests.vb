@@ -1,7 +1,7 @@
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 
-''' <summary>J15 and J16: the print preview of each sheet family, through btnPrintPreview_Click.</summary>
+''' <summary>The print preview of each sheet family, through btnPrintPreview_Click, and its window.</summary>
 Public Class PrintPreviewTests
     Implements IDisposable
 
@@ -187,7 +187,7 @@ Public Class PrintPreviewTests
     End Sub
 
     <Fact>
-    Public Sub J16_SizeButtonsAndBorderBoxChangeTheLabelFields()
+    Public Sub SizeButtonsAndBorderBoxChangeTheLabelFields()
         SavePanel(form, 0, form.btnSaveInsert6, form.TBCartellinoA6, "Rossi")
         form.RBCartaLibera.PerformClick()
         Dim size As Single = form.fontDialog.Font.Size
