@@ -31,9 +31,9 @@ Partial Public Class FormView
         Dim myHeight As Integer
         Dim myWidth As Integer
 
-        Dim leftMargin As Integer
-        Dim topMargin As Integer
-        Dim bottomMargin As Integer
+        Dim horizontalMargin As Integer
+        Dim verticalAdjust As Integer
+        Dim verticalMargin As Integer
 
         Dim objALIGN As CrystalDecisions.Shared.Alignment
 
@@ -75,46 +75,46 @@ Partial Public Class FormView
 
         ' The three margin variables are passed here before any size is computed. Every
         ' subtraction and offset below uses whatever values they hold after this call.
-        setMargins(bottomMargin, topMargin, leftMargin)
+        setMargins(verticalMargin, verticalAdjust, horizontalMargin)
 
         Me.Cursor = Cursors.WaitCursor
 
         If RBCartaLibera.Checked Then
             ' Free paper is handled entirely by stampaLibera. It gets the same alignment, margins
             ' and working variables as the inline branches.
-            stampaLibera(rptpre_pulsantiere, rptPreview, myCartellino, objALIGN, myHeight, myLeft, myTop, myWidth, bottomMargin, topMargin, leftMargin)
+            stampaLibera(rptpre_pulsantiere, rptPreview, myCartellino, objALIGN, myHeight, myLeft, myTop, myWidth, verticalMargin, verticalAdjust, horizontalMargin)
 
         ElseIf RBCarta6Pulsanti.Checked Then
             If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
                 ' These sizes feed the dataset fill and must be taken from the report's field
                 ' before it is adjusted, minus the same margins the loop below removes. Example: a
-                ' field 500 high with bottomMargin 60 passes 440. Only the first field's width is
+                ' field 500 high with verticalMargin 60 passes 440. Only the first field's width is
                 ' read; for the other three fields only the height is read.
-                CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti.Section3.ReportObjects("FieldCartellino4").Height - verticalMargin
             ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
                 ' Index 2 reads its sizes from the MetalDx section only. The MetalSx fields
                 ' adjusted further down are assumed to share these dimensions.
-                CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects("MetalDxCartellino4").Height - verticalMargin
             ElseIf cbModules.SelectedIndex = ModuleTypes.Type316Analog Then
-                CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects("FieldCartellino4").Height - verticalMargin
             ElseIf cbModules.SelectedIndex = ModuleTypes.TypeVandalcom Then
-                CartellinoHeightWithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects("FieldCartellino4").Height - verticalMargin
             End If
 
             ' The combo index is cast straight to ModuleTypes, so the order of the cbModules items
@@ -134,30 +134,30 @@ Partial Public Class FormView
                             If rptpreCartellini6Pulsanti.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                                 myCartellino = CType(rptpreCartellini6Pulsanti.Section3.ReportObjects(cartellino), FieldObject)
                                 If myCartellino.Name = "FieldCartellino" Or myCartellino.Name = "FieldCartellino2" Or myCartellino.Name = "FieldCartellino3" Or myCartellino.Name = "FieldCartellino4" Then
-                                    myHeight = myCartellino.Height - bottomMargin
-                                    ' The top moves down by half the bottom margin plus the whole
-                                    ' top margin, while the height shrinks by the full bottom
-                                    ' margin. The bottom margin therefore comes off in two halves,
+                                    myHeight = myCartellino.Height - verticalMargin
+                                    ' The top moves down by half the vertical margin plus the
+                                    ' vertical adjust, while the height shrinks by the full vertical
+                                    ' margin. The vertical margin therefore comes off in two halves,
                                     ' one above and one below. Example: Top 100, Height 500,
-                                    ' bottomMargin 60, topMargin 20 gives Top 150 and Height 440.
-                                    ' bottomMargin / 2 is Double division and CInt rounds half to
-                                    ' even, so with bottomMargin 45 and topMargin 0, 100 + 22.5
-                                    ' becomes 122, not 123.
-                                    myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
-                                    ' Every alignment removes leftMargin from the width; the
+                                    ' verticalMargin 60, verticalAdjust 20 gives Top 150 and Height
+                                    ' 440. verticalMargin / 2 is Double division and CInt rounds half
+                                    ' to even, so with verticalMargin 45 and verticalAdjust 0, 100 +
+                                    ' 22.5 becomes 122, not 123.
+                                    myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
+                                    ' Every alignment removes horizontalMargin from the width; the
                                     ' alignment only decides where that space goes. Example: Left
-                                    ' 200, Width 1000, leftMargin 80 gives Width 920. Centred puts
-                                    ' Left at 240, taking 40 off each side. Left-aligned puts Left
+                                    ' 200, Width 1000, horizontalMargin 80 gives Width 920. Centred
+                                    ' puts Left at 240, taking 40 off each side. Left-aligned puts Left
                                     ' at 280 and keeps the right edge at 1200. Right-aligned keeps
                                     ' Left at 200 and pulls the right edge in to 1120.
                                     If objALIGN = Alignment.HorizontalCenterAlign Then
-                                        myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                        myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                     ElseIf objALIGN = Alignment.LeftAlign Then
-                                        myLeft = myCartellino.Left + leftMargin
+                                        myLeft = myCartellino.Left + horizontalMargin
                                     ElseIf objALIGN = Alignment.RightAlign Then
                                         myLeft = myCartellino.Left
                                     End If
-                                    myWidth = myCartellino.Width - leftMargin
+                                    myWidth = myCartellino.Width - horizontalMargin
                                     ' Colour and font from fontDialog are applied only when
                                     ' auto-size is off. Otherwise the field keeps the font defined
                                     ' in the report.
@@ -186,16 +186,16 @@ Partial Public Class FormView
                             If rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                                 myCartellino = CType(rptpreCartellini6Pulsanti.MetalDxSection3.ReportObjects(cartellino), FieldObject)
                                 If myCartellino.Name = "MetalDxCartellino" Or myCartellino.Name = "MetalDxCartellino2" Or myCartellino.Name = "MetalDxCartellino3" Or myCartellino.Name = "MetalDxCartellino4" Then
-                                    myHeight = myCartellino.Height - bottomMargin
-                                    myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                                    myHeight = myCartellino.Height - verticalMargin
+                                    myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                                     If objALIGN = Alignment.HorizontalCenterAlign Then
-                                        myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                        myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                     ElseIf objALIGN = Alignment.LeftAlign Then
-                                        myLeft = myCartellino.Left + leftMargin
+                                        myLeft = myCartellino.Left + horizontalMargin
                                     ElseIf objALIGN = Alignment.RightAlign Then
                                         myLeft = myCartellino.Left
                                     End If
-                                    myWidth = myCartellino.Width - leftMargin
+                                    myWidth = myCartellino.Width - horizontalMargin
                                     If Not CBAutoSizeText.Checked Then
                                         myCartellino.Color = fontDialog.Color
                                         myCartellino.ApplyFont(fontDialog.Font)
@@ -212,16 +212,16 @@ Partial Public Class FormView
                             If rptpreCartellini6Pulsanti.MetalSxSection3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                                 myCartellino = CType(rptpreCartellini6Pulsanti.MetalSxSection3.ReportObjects(cartellino), FieldObject)
                                 If myCartellino.Name = "MetalSxCartellino" Or myCartellino.Name = "MetalSxCartellino2" Or myCartellino.Name = "MetalSxCartellino3" Or myCartellino.Name = "MetalSxCartellino4" Then
-                                    myHeight = myCartellino.Height - bottomMargin
-                                    myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                                    myHeight = myCartellino.Height - verticalMargin
+                                    myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                                     If objALIGN = Alignment.HorizontalCenterAlign Then
-                                        myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                        myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                     ElseIf objALIGN = Alignment.LeftAlign Then
-                                        myLeft = myCartellino.Left + leftMargin
+                                        myLeft = myCartellino.Left + horizontalMargin
                                     ElseIf objALIGN = Alignment.RightAlign Then
                                         myLeft = myCartellino.Left
                                     End If
-                                    myWidth = myCartellino.Width - leftMargin
+                                    myWidth = myCartellino.Width - horizontalMargin
                                     If Not CBAutoSizeText.Checked Then
                                         myCartellino.Color = fontDialog.Color
                                         myCartellino.ApplyFont(fontDialog.Font)
@@ -249,16 +249,16 @@ Partial Public Class FormView
                         If rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                             myCartellino = CType(rptpreCartellini6Pulsanti_316Analog.Section3.ReportObjects(cartellino), FieldObject)
                             If myCartellino.Name = "FieldCartellino" Or myCartellino.Name = "FieldCartellino2" Or myCartellino.Name = "FieldCartellino3" Or myCartellino.Name = "FieldCartellino4" Then
-                                myHeight = myCartellino.Height - bottomMargin
-                                myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                                myHeight = myCartellino.Height - verticalMargin
+                                myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                                 If objALIGN = Alignment.HorizontalCenterAlign Then
-                                    myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                    myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                 ElseIf objALIGN = Alignment.LeftAlign Then
-                                    myLeft = myCartellino.Left + leftMargin
+                                    myLeft = myCartellino.Left + horizontalMargin
                                 ElseIf objALIGN = Alignment.RightAlign Then
                                     myLeft = myCartellino.Left
                                 End If
-                                myWidth = myCartellino.Width - leftMargin
+                                myWidth = myCartellino.Width - horizontalMargin
                                 If Not CBAutoSizeText.Checked Then
                                     myCartellino.Color = fontDialog.Color
                                     myCartellino.ApplyFont(fontDialog.Font)
@@ -280,16 +280,16 @@ Partial Public Class FormView
                         If rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                             myCartellino = CType(rptPreCartellini6Pulsanti_Vandalcom.Section3.ReportObjects(cartellino), FieldObject)
                             If myCartellino.Name = "FieldCartellino" Or myCartellino.Name = "FieldCartellino2" Or myCartellino.Name = "FieldCartellino3" Or myCartellino.Name = "FieldCartellino4" Then
-                                myHeight = myCartellino.Height - bottomMargin
-                                myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                                myHeight = myCartellino.Height - verticalMargin
+                                myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                                 If objALIGN = Alignment.HorizontalCenterAlign Then
-                                    myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                    myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                 ElseIf objALIGN = Alignment.LeftAlign Then
-                                    myLeft = myCartellino.Left + leftMargin
+                                    myLeft = myCartellino.Left + horizontalMargin
                                 ElseIf objALIGN = Alignment.RightAlign Then
                                     myLeft = myCartellino.Left
                                 End If
-                                myWidth = myCartellino.Width - leftMargin
+                                myWidth = myCartellino.Width - horizontalMargin
                                 If Not CBAutoSizeText.Checked Then
                                     myCartellino.Color = fontDialog.Color
                                     myCartellino.ApplyFont(fontDialog.Font)
@@ -385,17 +385,17 @@ Partial Public Class FormView
             ' Three-button cards handle only indexes 1 and 2. Both use the same report instance,
             ' and only the section differs: Section3 or MetalSection3.
             If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
-                CartellinoHeightWithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptPreCartellini3Pulsanti.Section3.ReportObjects("FieldCartellino4").Height - verticalMargin
             ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
-                CartellinoHeightWithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptPreCartellini3Pulsanti.MetalSection3.ReportObjects("MetalCartellino4").Height - verticalMargin
             End If
 
             ' The 3-button fill uses the same enum cast as the 6-button one, so it relies on the
@@ -409,16 +409,16 @@ Partial Public Class FormView
                     If rptPreCartellini3Pulsanti.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                         myCartellino = CType(rptPreCartellini3Pulsanti.Section3.ReportObjects(cartellino), FieldObject)
                         If myCartellino.Name = "FieldCartellino" Or myCartellino.Name = "FieldCartellino2" Or myCartellino.Name = "FieldCartellino3" Or myCartellino.Name = "FieldCartellino4" Then
-                            myHeight = myCartellino.Height - bottomMargin
-                            myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                            myHeight = myCartellino.Height - verticalMargin
+                            myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                             If objALIGN = Alignment.HorizontalCenterAlign Then
-                                myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                             ElseIf objALIGN = Alignment.LeftAlign Then
-                                myLeft = myCartellino.Left + leftMargin
+                                myLeft = myCartellino.Left + horizontalMargin
                             ElseIf objALIGN = Alignment.RightAlign Then
                                 myLeft = myCartellino.Left
                             End If
-                            myWidth = myCartellino.Width - leftMargin
+                            myWidth = myCartellino.Width - horizontalMargin
                             If Not CBAutoSizeText.Checked Then
                                 myCartellino.Color = fontDialog.Color
                                 myCartellino.ApplyFont(fontDialog.Font)
@@ -436,16 +436,16 @@ Partial Public Class FormView
                     If rptPreCartellini3Pulsanti.MetalSection3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                         myCartellino = CType(rptPreCartellini3Pulsanti.MetalSection3.ReportObjects(cartellino), FieldObject)
                         If myCartellino.Name = "MetalCartellino" Or myCartellino.Name = "MetalCartellino2" Or myCartellino.Name = "MetalCartellino3" Or myCartellino.Name = "MetalCartellino4" Then
-                            myHeight = myCartellino.Height - bottomMargin
-                            myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                            myHeight = myCartellino.Height - verticalMargin
+                            myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                             If objALIGN = Alignment.HorizontalCenterAlign Then
-                                myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                             ElseIf objALIGN = Alignment.LeftAlign Then
-                                myLeft = myCartellino.Left + leftMargin
+                                myLeft = myCartellino.Left + horizontalMargin
                             ElseIf objALIGN = Alignment.RightAlign Then
                                 myLeft = myCartellino.Left
                             End If
-                            myWidth = myCartellino.Width - leftMargin
+                            myWidth = myCartellino.Width - horizontalMargin
                             If Not CBAutoSizeText.Checked Then
                                 myCartellino.Color = fontDialog.Color
                                 myCartellino.ApplyFont(fontDialog.Font)
@@ -531,23 +531,23 @@ Partial Public Class FormView
             ' The single module has three layouts. Indexes 1 and 2 use ReportCartellinoSingolo
             ' with different sections, and index 4 uses the separate Vandalcom report.
             If cbModules.SelectedIndex = ModuleTypes.TypeiKall Then
-                CartellinoHeightWithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo.Section3.ReportObjects("FieldCartellino4").Height - verticalMargin
             ElseIf cbModules.SelectedIndex = ModuleTypes.TypeiKallMetal Then
-                CartellinoHeightWithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo.MetalSection3.ReportObjects("MetalCartellino4").Height - verticalMargin
             ElseIf cbModules.SelectedIndex = ModuleTypes.TypeVandalcom Then
-                CartellinoHeightWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Height - bottomMargin
-                CartellinoWidthWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Width - leftMargin
-                CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino2").Height - bottomMargin
-                CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino3").Height - bottomMargin
-                CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino4").Height - bottomMargin
+                CartellinoHeightWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Height - verticalMargin
+                CartellinoWidthWithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino").Width - horizontalMargin
+                CartellinoHeight2WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino2").Height - verticalMargin
+                CartellinoHeight3WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino3").Height - verticalMargin
+                CartellinoHeight4WithoutMargins = rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects("FieldCartellino4").Height - verticalMargin
             End If
 
             ' The single-module fill receives the margin-reduced sizes of whichever layout the
@@ -562,16 +562,16 @@ Partial Public Class FormView
                             If rptPreCartellinoSingolo.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                                 myCartellino = CType(rptPreCartellinoSingolo.Section3.ReportObjects(cartellino), FieldObject)
                                 If myCartellino.Name = "FieldCartellino" Or myCartellino.Name = "FieldCartellino2" Or myCartellino.Name = "FieldCartellino3" Or myCartellino.Name = "FieldCartellino4" Then
-                                    myHeight = myCartellino.Height - bottomMargin
-                                    myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                                    myHeight = myCartellino.Height - verticalMargin
+                                    myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                                     If objALIGN = Alignment.HorizontalCenterAlign Then
-                                        myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                        myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                     ElseIf objALIGN = Alignment.LeftAlign Then
-                                        myLeft = myCartellino.Left + leftMargin
+                                        myLeft = myCartellino.Left + horizontalMargin
                                     ElseIf objALIGN = Alignment.RightAlign Then
                                         myLeft = myCartellino.Left
                                     End If
-                                    myWidth = myCartellino.Width - leftMargin
+                                    myWidth = myCartellino.Width - horizontalMargin
                                     If Not CBAutoSizeText.Checked Then
                                         myCartellino.Color = fontDialog.Color
                                         myCartellino.ApplyFont(fontDialog.Font)
@@ -589,16 +589,16 @@ Partial Public Class FormView
                             If rptPreCartellinoSingolo.MetalSection3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                                 myCartellino = CType(rptPreCartellinoSingolo.MetalSection3.ReportObjects(cartellino), FieldObject)
                                 If myCartellino.Name = "MetalCartellino" Or myCartellino.Name = "MetalCartellino2" Or myCartellino.Name = "MetalCartellino3" Or myCartellino.Name = "MetalCartellino4" Then
-                                    myHeight = myCartellino.Height - bottomMargin
-                                    myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                                    myHeight = myCartellino.Height - verticalMargin
+                                    myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                                     If objALIGN = Alignment.HorizontalCenterAlign Then
-                                        myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                        myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                     ElseIf objALIGN = Alignment.LeftAlign Then
-                                        myLeft = myCartellino.Left + leftMargin
+                                        myLeft = myCartellino.Left + horizontalMargin
                                     ElseIf objALIGN = Alignment.RightAlign Then
                                         myLeft = myCartellino.Left
                                     End If
-                                    myWidth = myCartellino.Width - leftMargin
+                                    myWidth = myCartellino.Width - horizontalMargin
                                     If Not CBAutoSizeText.Checked Then
                                         myCartellino.Color = fontDialog.Color
                                         myCartellino.ApplyFont(fontDialog.Font)
@@ -622,16 +622,16 @@ Partial Public Class FormView
                         If rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects(cartellino).Kind = ReportObjectKind.FieldObject Then
                             myCartellino = CType(rptPreCartellinoSingolo_Vandalcom.Section3.ReportObjects(cartellino), FieldObject)
                             If myCartellino.Name = "FieldCartellino" Or myCartellino.Name = "FieldCartellino2" Or myCartellino.Name = "FieldCartellino3" Or myCartellino.Name = "FieldCartellino4" Then
-                                myHeight = myCartellino.Height - bottomMargin
-                                myTop = CInt(myCartellino.Top + bottomMargin / 2 + topMargin)
+                                myHeight = myCartellino.Height - verticalMargin
+                                myTop = CInt(myCartellino.Top + verticalMargin / 2 + verticalAdjust)
                                 If objALIGN = Alignment.HorizontalCenterAlign Then
-                                    myLeft = CInt(myCartellino.Left + leftMargin / 2)
+                                    myLeft = CInt(myCartellino.Left + horizontalMargin / 2)
                                 ElseIf objALIGN = Alignment.LeftAlign Then
-                                    myLeft = myCartellino.Left + leftMargin
+                                    myLeft = myCartellino.Left + horizontalMargin
                                 ElseIf objALIGN = Alignment.RightAlign Then
                                     myLeft = myCartellino.Left
                                 End If
-                                myWidth = myCartellino.Width - leftMargin
+                                myWidth = myCartellino.Width - horizontalMargin
                                 If Not CBAutoSizeText.Checked Then
                                     myCartellino.Color = fontDialog.Color
                                     myCartellino.ApplyFont(fontDialog.Font)
@@ -649,7 +649,7 @@ Partial Public Class FormView
 
         ElseIf RBCartaQuadra.Checked Then
             ' The square panel is delegated to stampaQuadra with the same alignment and margins.
-            stampaQuadra(rptpre_quadra, rptPreview, myCartellino, objALIGN, myHeight, myLeft, myTop, myWidth, bottomMargin, topMargin, leftMargin)
+            stampaQuadra(rptpre_quadra, rptPreview, myCartellino, objALIGN, myHeight, myLeft, myTop, myWidth, verticalMargin, verticalAdjust, horizontalMargin)
 
         Else
             ' When no sheet option is checked, no preview is shown.
